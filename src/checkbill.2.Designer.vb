@@ -1,0 +1,4 @@
+Partial Class checkbill
+    Inherits System.Windows.Forms.Form
+
+End Class
