@@ -68,15 +68,15 @@ Public Class atmmoney
         RFreaderStr = tnmenu.RFreader_Str
         COM_Port = 0
         LogTime = Strings.Right("00" & Trim(Str$(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str$(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str$(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str$(Year(Today))) & "-" & Strings.Right("00" & Trim(Str$(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(Today))), 2)
+        LogDay = Trim(Str$(Year(Today))) & "-" & Strings.Right("00" & Trim(Str$(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         vdate.Text = LogDay
         If tnmenu.Time_HL = 0 Then
             If LogTime < tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str$(Year(DateAdd("d", -1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", -1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(DateAdd("d", -1, CDate(LogDay))))), 2)
+                vdate.Text = Trim(Str$(Year(DateAdd("d", -1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", -1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(LogDay))))), 2)
             End If
         Else
             If LogTime > tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str$(Year(DateAdd("d", 1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", 1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(DateAdd("d", 1, CDate(LogDay))))), 2)
+                vdate.Text = Trim(Str$(Year(DateAdd("d", 1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", 1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(LogDay))))), 2)
             End If
         End If
         Label9.Text = ""
@@ -120,7 +120,7 @@ Public Class atmmoney
             Exit Sub
         End If
         LogTime = Strings.Right("00" & Trim(Str$(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str$(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str$(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str$(Year(Today))) & "-" & Strings.Right("00" & Trim(Str$(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(Today))), 2)
+        LogDay = Trim(Str$(Year(Today))) & "-" & Strings.Right("00" & Trim(Str$(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         RfConn = New Odbc.OdbcConnection(RFreaderStr)    '建連線物件
         RfConn.Open()           '開啟資料庫連線
         SQL = "insert into coinin (vdate,machno,machine,coinbox,coinqty,userid,vtime,kindcoin,kindno,machid,machser,machfl) values ('" & vdate.Text & "',?,'" & tTransfer(machine.Text) & "','" & Val(coinbox.Text) & "','" & Val(coinqty.Text) & "','" & tTransfer(userid.Text) & "','" & LogDay & " " & LogTime & "','" & Kindcoin & "','" & Kindno & "','" & tTransfer(machid1.Text) & "','" & tTransfer(machser1.Text) & "','" & tTransfer(machfl1.Text) & "')"
@@ -656,7 +656,7 @@ Public Class atmmoney
         If Not IsDate(vdate.Text) Then
             Exit Sub
         End If
-        vdate.Text = Trim(Str$(Year(DateAdd("d", 1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", 1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
+        vdate.Text = Trim(Str$(Year(DateAdd("d", 1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", 1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
 
         Grid1.Rows.Clear()
         RfConn = New Odbc.OdbcConnection(RFreaderStr)    '建連線物件
@@ -681,7 +681,7 @@ Public Class atmmoney
         If Not IsDate(vdate.Text) Then
             Exit Sub
         End If
-        vdate.Text = Trim(Str$(Year(DateAdd("d", -1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", -1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
+        vdate.Text = Trim(Str$(Year(DateAdd("d", -1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str$(Month(DateAdd("d", -1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str$(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
         Grid1.Rows.Clear()
         RfConn = New Odbc.OdbcConnection(RFreaderStr)    '建連線物件
         RfConn.Open()           '開啟資料庫連線

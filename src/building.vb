@@ -138,7 +138,7 @@ Public Class building
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         ' Builds today's date as yyyy-MM-dd. Str puts a leading space before a positive number,
         ' hence Trim; Right("00" & "7", 2) gives "07", while "12" stays "12".
-        Dim ndate As String = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        Dim ndate As String = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
 
 
         ' Every failing statement below is skipped and the next one runs. ALTERs that add a column

@@ -107,7 +107,7 @@ Public Class cashmoney
         ' zero-pads, giving HH:mm:ss and yyyy-MM-dd, so these strings compare in time and date
         ' order as text.
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         TNdate.Text = LogDay
         'Re-date
         If tnmenu.Time_HL = 0 Then
@@ -116,12 +116,12 @@ Public Class cashmoney
             ' compare as text, which orders correctly only when Trans_Time has the same
             ' zero-padded HH:mm:ss form.
             If LogTime < tnmenu.Trans_Time Then
-                TNdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(LogDay))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", -1, CDate(LogDay))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(DateAdd("d", -1, CDate(LogDay))))), 2)
+                TNdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(LogDay))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", -1, CDate(LogDay))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(LogDay))))), 2)
             End If
         Else
             ' With any other Time_HL, a time after Trans_Time belongs to the next day's batch.
             If LogTime > tnmenu.Trans_Time Then
-                TNdate.Text = Trim(Str(Year(DateAdd("d", +1, CDate(LogDay))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", +1, CDate(LogDay))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(DateAdd("d", +1, CDate(LogDay))))), 2)
+                TNdate.Text = Trim(Str(Year(DateAdd("d", +1, CDate(LogDay))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", +1, CDate(LogDay))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", +1, CDate(LogDay))))), 2)
             End If
         End If
         ' This is the latest batch date allowed; vdateup stops here.
@@ -196,7 +196,7 @@ Public Class cashmoney
         ' another handler.
         If RfConn.State = 1 Then Exit Sub
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         If NewRow Then Exit Sub
         If Trim(machine.Text) = "" Then MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgmacherror"), MsgBoxStyle.OkOnly, "Error") : Exit Sub
         If Trim(machid.Text) = "" Then MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgmachiderror"), MsgBoxStyle.OkOnly, "Error") : Exit Sub
@@ -323,7 +323,7 @@ Public Class cashmoney
             rs.Close()
             ' With no stored value for that month, the value is built from "01" and the two-digit
             ' result of Last_Date for the batch date.
-            If Trim(BBEE) = "" Then BBEE = "01" + Right("00" + Trim(Last_Date(CDate(Me.TNdate.Text))), 2)
+            If Trim(BBEE) = "" Then BBEE = "01" + Microsoft.VisualBasic.Right("00" + Trim(Last_Date(CDate(Me.TNdate.Text))), 2)
             '-------<2009/07/28 >
             SQL = "insert into money (vdate,vtime,machno,machine,begmeter,endmeter,coinqty,userid,machid,machser,machfl,unpri,bi1range,cash,ban) values (" _
             & "?,?" _
@@ -666,7 +666,7 @@ Public Class cashmoney
         Result = MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "closedatayesno") + Kind.Text, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "End")
         If Result = MsgBoxResult.No Then Exit Sub
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         'Read Money Rate
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
@@ -729,7 +729,7 @@ Public Class cashmoney
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         Kindno = 0
         Button3.PerformClick()
     End Sub
@@ -996,13 +996,13 @@ Public Class cashmoney
             ' yyyy-MM-dd text compares in date order, so the date cannot move past the one set at
             ' load. vdatedown has no lower limit.
             If TNdate.Text >= vLastDate Then Exit Sub
-            TNdate.Text = Trim(Str(Year(DateAdd("d", +1, CDate(TNdate.Text))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", +1, CDate(TNdate.Text))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(DateAdd("d", +1, CDate(TNdate.Text))))), 2)
+            TNdate.Text = Trim(Str(Year(DateAdd("d", +1, CDate(TNdate.Text))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", +1, CDate(TNdate.Text))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", +1, CDate(TNdate.Text))))), 2)
         End If
 
     End Sub
     Private Sub vdatedown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdatedown.Click
         If IsDate(TNdate.Text) Then
-            TNdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(TNdate.Text))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", -1, CDate(TNdate.Text))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(DateAdd("d", -1, CDate(TNdate.Text))))), 2)
+            TNdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(TNdate.Text))))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(DateAdd("d", -1, CDate(TNdate.Text))))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(TNdate.Text))))), 2)
         End If
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class checkbill
             If scoin.Checked = True Then KindCoin = "" Else KindCoin = "*"
             Panel1.Enabled = False
             LogTime = Strings.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-            LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(Today))), 2)
+            LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
             overtime.Text = LogDay & " " & LogTime
             '資料檢查
             byy.Text = Trim(Str(byy.Text))

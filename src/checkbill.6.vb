@@ -40,7 +40,7 @@ Partial Public Class checkbill
         RFConnCom.Parameters.AddWithValue("kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader()
         While rs.Read()
-            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs("vdate")))), 2)
+            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs("vdate")))), 2)
             PTdata(TotalLines, 1) = rs("machno")
             PTdata(TotalLines, 2) = rs("machine")
             ' Issued tokens are negated so they print as negative amounts. The sign later chooses
@@ -64,7 +64,7 @@ Partial Public Class checkbill
         RFConnCom.Parameters.AddWithValue("kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader()
         While rs.Read()
-            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs("vdate")))), 2)
+            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs("vdate")))), 2)
             PTdata(TotalLines, 1) = rs("machno")
             PTdata(TotalLines, 2) = rs("machine")
             PTdata(TotalLines, 3) = rs("coinbox")
@@ -84,7 +84,7 @@ Partial Public Class checkbill
         RFConnCom.Parameters.AddWithValue("kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader()
         While rs.Read()
-            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs("vdate")))), 2)
+            PTdata(TotalLines, 0) = Trim(Str(Year(rs("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs("vdate")))), 2)
             PTdata(TotalLines, 1) = ""
             PTdata(TotalLines, 2) = "開箱合計"
             PTdata(TotalLines, 3) = rs("coinboxx")

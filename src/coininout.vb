@@ -99,10 +99,10 @@ Public Class coininout
 
         eyy.Text = Trim(Str(Year(Today)))    'yyyy
         emm.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) 'mm
-        edd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)    'dd
+        edd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)    'dd
         byy.Text = Trim(Str(Year(Today)))    'yyyy
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) 'mm
-        bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)    'dd
+        bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)    'dd
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & bdd.Text
         eYYMMDD = eyy.Text & "-" & emm.Text & "-" & edd.Text
 
@@ -202,7 +202,7 @@ Public Class coininout
             ' When the range starts on day 01, the opening-balance date shown is the last day of
             ' the previous month.
             If bdd.Text = "01" Then
-                TextBox1.Text = Trim(Str(Year(DateAdd("d", -1, CDate(bYYMMDD))))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(bYYMMDD))))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(DateAdd("d", -1, CDate(bYYMMDD))))), 2)
+                TextBox1.Text = Trim(Str(Year(DateAdd("d", -1, CDate(bYYMMDD))))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(bYYMMDD))))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(bYYMMDD))))), 2)
             End If
 
             ' Transfers dated before the start day are added to the carried stock. The first row
@@ -249,7 +249,7 @@ Public Class coininout
                 Case Else
                     Kind = ""
             End Select
-            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs.Item("vdate")))), 2)
+            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs.Item("vdate")))), 2)
             ' Issues are negated so that they subtract from the running balance below.
             Grid1.Rows.Add(LogDay, rs.Item("machno") & "-" & rs.Item("machser"), rs.Item("machine"), rs.Item("coinbox") * -1, rs.Item("coinqty") * -1, 0, rs.Item("userid"), rs.Item("vtime"), Kind)
         Loop
@@ -280,7 +280,7 @@ Public Class coininout
                 Case Else
                     Kind = ""
             End Select
-            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs.Item("vdate")))), 2)
+            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs.Item("vdate")))), 2)
             Grid1.Rows.Add(LogDay, rs.Item("machno") & "-" & rs.Item("machser"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), 0, rs.Item("userid"), rs.Item("vtime"), Kind)
         Loop
         rs.Close()
@@ -293,7 +293,7 @@ Public Class coininout
         rs = RFConnCom.ExecuteReader()
         Do While rs.Read = True
             Kind = "開箱"
-            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(rs.Item("vdate")))), 2)
+            LogDay = Trim(Str(Year(rs.Item("vdate")))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("vdate")))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs.Item("vdate")))), 2)
             Grid1.Rows.Add(LogDay, "", "開箱小計", rs.Item("coinboxx"), rs.Item("coinqtyx"), 0, rs.Item("userid"), rs.Item("vtime"), Kind)
             Grid1.CurrentCell = Grid1.Rows(Grid1.Rows.Count - 1).Cells(1)
             ' finaltotal is reused here. The carried opening value was already copied into

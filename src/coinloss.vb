@@ -83,7 +83,7 @@ Public Class coinloss
         ' Builds "yyyy-MM-dd". The same format is used for vdate and for the date part of vtime.
         LogDay = Trim(Str(Year(Today))) & "-" & _
                                Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & _
-                               Strings.Right("00" & Trim(Str(Day(Today))), 2)
+                               Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
 
         vdate.Text = LogDay
 
@@ -96,13 +96,13 @@ Public Class coinloss
             If LogTime < tnmenu.Trans_Time Then
                 vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(LogDay))))) & "-" & _
                                Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(LogDay))))), 2) & "-" & _
-                               Strings.Right("00" & Trim(Str(Day(DateAdd("d", -1, CDate(LogDay))))), 2)
+                               Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(LogDay))))), 2)
             End If
         Else
             If LogTime > tnmenu.Trans_Time Then
                 vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(LogDay))))) & "-" & _
                                Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(LogDay))))), 2) & "-" & _
-                               Strings.Right("00" & Trim(Str(Day(DateAdd("d", 1, CDate(LogDay))))), 2)
+                               Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(LogDay))))), 2)
             End If
         End If
 
@@ -160,7 +160,7 @@ Public Class coinloss
         If IsDate(vdate.Text) Then
             vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(vdate.Text))))) & "-" & _
                            Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(vdate.Text))))), 2) & "-" & _
-                           Strings.Right("00" & Trim(Str(Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
+                           Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
             Grid1.Rows.Clear()
             '資料連接
             RfConn = New OdbcConnection(RFreaderStr)
@@ -186,7 +186,7 @@ Public Class coinloss
         If IsDate(vdate.Text) Then
             vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(vdate.Text))))) & "-" & _
                            Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(vdate.Text))))), 2) & "-" & _
-                           Strings.Right("00" & Trim(Str(Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
+                           Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
             Grid1.Rows.Clear()
             '資料連接
             RfConn = New OdbcConnection(RFreaderStr)
@@ -219,7 +219,7 @@ Public Class coinloss
 
         LogDay = Trim(Str(Year(Today))) & "-" & _
                                Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & _
-                               Strings.Right("00" & Trim(Str(Day(Today))), 2)
+                               Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         '資料連接
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()

@@ -80,7 +80,7 @@ Public Class freeout
         ' Str puts a leading space before positive numbers, so Trim is needed before padding. For
         ' example 9:05:03 becomes "09:05:03", and LogDay comes out as yyyy-MM-dd.
         LogTime = Strings.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         vdate.Text = LogDay
         If tnmenu.Time_HL = 0 Then
             ' LogTime and Trans_Time are compared as strings, which orders correctly only because
@@ -88,11 +88,11 @@ Public Class freeout
             ' 02:30:00 belongs to the previous business day. With any other Time_HL, times after
             ' the cutover belong to the next day.
             If LogTime < tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", -1, CDate(LogDay))))), 2)
+                vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(LogDay))))), 2)
             End If
         Else
             If LogTime > tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", 1, CDate(LogDay))))), 2)
+                vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(LogDay))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(LogDay))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(LogDay))))), 2)
             End If
         End If
         '顯示本日交易資料---------------------------------------------------------------------------------------
@@ -133,7 +133,7 @@ Public Class freeout
     Private Sub vdateup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdateup.Click
         If RfConn.State = ConnectionState.Open Then Exit Sub
         If IsDate(vdate.Text) Then
-            vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
+            vdate.Text = Trim(Str(Year(DateAdd("d", 1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, CDate(vdate.Text))))), 2)
             GoTo SHOW
         End If
         Exit Sub
@@ -158,7 +158,7 @@ SHOW:
     Private Sub vdatedown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdatedown.Click
         If RfConn.State = ConnectionState.Open Then Exit Sub
         If IsDate(vdate.Text) Then
-            vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
+            vdate.Text = Trim(Str(Year(DateAdd("d", -1, CDate(vdate.Text))))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", -1, CDate(vdate.Text))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, CDate(vdate.Text))))), 2)
             GoTo SHOW
         End If
         Exit Sub
@@ -186,7 +186,7 @@ SHOW:
         If Val(coinqty.Text) = 0 And Val(coinbox.Text) = 0 Then Exit Sub
         If machno.Text = "" Or machine.Text = "" Then Exit Sub
         LogTime = Strings.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         '將 macno 資料搬入 coinout  ----------------------------------
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()

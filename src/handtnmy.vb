@@ -241,7 +241,7 @@ Public Class handtnmy
             ' When no month range is stored, the default is "01" plus the month's last day in two
             ' digits, e.g. last day 31 gives "0131".
             If Trim(BBEE) = "" Then
-                BBEE = "01" & Right("00" & Trim(rfpcb_lib.Last_Date(CDate(TNdate.Text))), 2)
+                BBEE = "01" & Microsoft.VisualBasic.Right("00" & Trim(rfpcb_lib.Last_Date(CDate(TNdate.Text))), 2)
             End If
 
             ' ODBC binds '?' parameters by position, not by name, so the AddWithValue calls below

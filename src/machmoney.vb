@@ -630,7 +630,7 @@ ErrMsg:
             ' In this first step vtime comes from the real sg1date time. The later steps use the
             ' synthetic counter.
             LogTime = Strings.Right("00" & Trim(Str(Hour(CDate(rs("sg1date"))))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(CDate(rs("sg1date"))))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(CDate(rs("sg1date"))))), 2)
-            LogDay = Trim(Str(Year(CDate(rs("sg1date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg1date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(CDate(rs("sg1date"))))), 2)
+            LogDay = Trim(Str(Year(CDate(rs("sg1date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg1date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(CDate(rs("sg1date"))))), 2)
             SQL = "select * from bb1  where bb1no=?"
             SQL2ConnCom = New OdbcCommand(SQL, SQL2Conn)
             AddArgs(SQL2ConnCom, rs("bb1no"))
@@ -729,7 +729,7 @@ ErrMsg:
             a = a + 1
             LogDate = DateAdd("s", a, "2020-07-01 00:00:00")
             LogTime = Strings.Right("00" & Trim(Str(Hour(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(LogDate))), 2)
-            LogDay = Trim(Str(Year(CDate(rs("sg1date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg1date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(CDate(rs("sg1date"))))), 2)
+            LogDay = Trim(Str(Year(CDate(rs("sg1date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg1date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(CDate(rs("sg1date"))))), 2)
             Application.DoEvents()
             Label1.Text = Val(Label1.Text) + rs("sg1qty2")
             SQL = "select * from bb1  where bb1no=?"
@@ -840,7 +840,7 @@ ErrMsg:
             a = a + 1
             LogDate = DateAdd("s", a, "2020-07-01 00:00:00")
             LogTime = Strings.Right("00" & Trim(Str(Hour(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(LogDate))), 2)
-            LogDay = Trim(Str(Year(CDate(rs("sg2date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg2date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(CDate(rs("sg2date"))))), 2)
+            LogDay = Trim(Str(Year(CDate(rs("sg2date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg2date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(CDate(rs("sg2date"))))), 2)
             Application.DoEvents()
             Label1.Text = Val(Label1.Text) + rs("sg2qty2")
 
@@ -931,7 +931,7 @@ ErrMsg:
             a = a + 1
             LogDate = DateAdd("s", a, "2020-07-01 00:00:00")
             LogTime = Strings.Right("00" & Trim(Str(Hour(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(LogDate))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(LogDate))), 2)
-            LogDay = Trim(Str(Year(CDate(rs("sg4date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg4date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(CDate(rs("sg4date"))))), 2)
+            LogDay = Trim(Str(Year(CDate(rs("sg4date"))))) & "-" & Strings.Right("00" & Trim(Str(Month(CDate(rs("sg4date"))))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(CDate(rs("sg4date"))))), 2)
             Application.DoEvents()
             Label1.Text = Val(Label1.Text) + rs("sg4rqty")
 

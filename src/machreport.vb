@@ -84,10 +84,10 @@ Public Class machreport
         xqtytotal.Text = 0
         eyy.Text = Trim(Str(Year(Today)))
         emm.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2)
-        edd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        edd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         byy.Text = Trim(Str(Year(Today)))
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2)
-        bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
 
         ' Dates are compared as text, so month and day must stay two digits; month 3 becomes "03"
         ' so the order matches calendar order.

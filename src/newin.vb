@@ -73,7 +73,7 @@ Public Class newin
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
         ' LogDay is yyyy-MM-dd with the same two-digit padding. It is always the calendar date,
         ' not the business date.
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         vdate.Text = LogDay
         ' The business day turns over at Trans_Time. With Time_HL = 0, a time before Trans_Time
         ' still belongs to the previous day. For example, "03:15:00" is below "06:00:00", so vdate
@@ -81,11 +81,11 @@ Public Class newin
         ' the next day.
         If tnmenu.Time_HL = 0 Then
             If LogTime < tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str(Year(DateAdd("d", -1, LogDay)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, LogDay)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(DateAdd("d", -1, LogDay)))), 2)
+                vdate.Text = Trim(Str(Year(DateAdd("d", -1, LogDay)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, LogDay)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, LogDay)))), 2)
             End If
         Else
             If LogTime > tnmenu.Trans_Time Then
-                vdate.Text = Trim(Str(Year(DateAdd("d", 1, LogDay)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", 1, LogDay)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(DateAdd("d", 1, LogDay)))), 2)
+                vdate.Text = Trim(Str(Year(DateAdd("d", 1, LogDay)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", 1, LogDay)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, LogDay)))), 2)
             End If
         End If
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
@@ -136,7 +136,7 @@ Public Class newin
             Exit Sub
         End If
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
         SQL = "insert into coinin (vdate,machno,machine,coinbox,coinqty,userid,vtime,kindcoin,kindno) values (?,?,?,?,?,?,?,?,?)"
@@ -520,7 +520,7 @@ Public Class newin
     Private Sub vdateup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdateup.Click
         If RfConn.State = 1 Then Exit Sub
         If IsDate(vdate.Text) Then
-            vdate.Text = Trim(Str(Year(DateAdd("d", 1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", 1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(DateAdd("d", 1, vdate.Text)))), 2)
+            vdate.Text = Trim(Str(Year(DateAdd("d", 1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", 1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, vdate.Text)))), 2)
             Grid1.Rows.Clear()
             RfConn = New Odbc.OdbcConnection(RFreaderStr)
             RfConn.Open()
@@ -544,7 +544,7 @@ Public Class newin
     Private Sub vdatedown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdatedown.Click
         If RfConn.State = 1 Then Exit Sub
         If IsDate(vdate.Text) Then
-            vdate.Text = Trim(Str(Year(DateAdd("d", -1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(DateAdd("d", -1, vdate.Text)))), 2)
+            vdate.Text = Trim(Str(Year(DateAdd("d", -1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, vdate.Text)))), 2)
             Grid1.Rows.Clear()
             RfConn = New Odbc.OdbcConnection(RFreaderStr)
             RfConn.Open()

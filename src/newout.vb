@@ -71,7 +71,7 @@ Public Class newout
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
         ' Produces "yyyy-MM-dd", with month 5 and day 3 giving "-05-03". Every query and insert
         ' matches vdate as text, so this format must stay the same across all of them.
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         vdate.Text = LogDay
         If tnmenu.Time_HL = 0 Then
             ' LogTime and Trans_Time are compared as strings, so this works only while both are
@@ -79,14 +79,14 @@ Public Class newout
             ' the previous business day.
             If LogTime < tnmenu.Trans_Time Then  '隔日早班服務取下一班
                 vdate.Text = Trim(Str(Year((DateAdd("d", -1, LogDay))))) & "-" & Microsoft.VisualBasic.Right("00" & (Trim(Str(Month((DateAdd("d", -1, LogDay)))))), 2) & _
-                       "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day((DateAdd("d", -1, LogDay))))), 2)
+                       "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day((DateAdd("d", -1, LogDay))))), 2)
             End If
         Else
             ' When Time_HL is nonzero the shift goes the other way: a time later than Trans_Time
             ' is filed under the next day.
             If LogTime > tnmenu.Trans_Time Then  '過渡日晚班服務取前一班
                 vdate.Text = Trim(Str(Year((DateAdd("d", 1, LogDay))))) & "-" & Microsoft.VisualBasic.Right("00" & (Trim(Str(Month((DateAdd("d", 1, LogDay)))))), 2) & _
-                       "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day((DateAdd("d", 1, LogDay))))), 2)
+                       "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day((DateAdd("d", 1, LogDay))))), 2)
             End If
         End If
         RfConn = New OdbcConnection(RFreaderStr)
@@ -132,7 +132,7 @@ Public Class newout
         If Val(coinqty.Text) = 0 And Val(coinbox.Text) = 0 Then Exit Sub
         If machno.Text = "" Or machine.Text = "" Then Exit Sub
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
 
@@ -560,7 +560,7 @@ Public Class newout
             ' Moves one day forward and rebuilds the zero-padded "yyyy-MM-dd" form, so the
             ' parameter matches the stored vdate text.
             vdate.Text = Trim(Str(Year((DateAdd("d", 1, CDate(vdate.Text)))))) & "-" & Microsoft.VisualBasic.Right("00" & (Trim(Str(Month((DateAdd("d", 1, CDate(vdate.Text))))))), 2) & _
-                "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day((DateAdd("d", 1, CDate(vdate.Text)))))), 2)
+                "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day((DateAdd("d", 1, CDate(vdate.Text)))))), 2)
             Grid1.Rows.Clear()
             RfConn = New OdbcConnection(RFreaderStr)
             RfConn.Open()
@@ -584,7 +584,7 @@ Public Class newout
         If IsDate(vdate.Text) = True Then
             ' Moves one day back, with the same zero-padded format as stepping forward.
             vdate.Text = Trim(Str(Year((DateAdd("d", -1, CDate(vdate.Text)))))) & "-" & Microsoft.VisualBasic.Right("00" & (Trim(Str(Month((DateAdd("d", -1, CDate(vdate.Text))))))), 2) & _
-                   "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day((DateAdd("d", -1, CDate(vdate.Text)))))), 2)
+                   "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day((DateAdd("d", -1, CDate(vdate.Text)))))), 2)
             Grid1.Rows.Clear()
             RfConn = New OdbcConnection(RFreaderStr)
             RfConn.Open()

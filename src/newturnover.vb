@@ -115,7 +115,7 @@ Public Class newturnover
             ' Weeks are added while their start still falls in or before the shown month. The
             ' first week may start in the previous month and the last may end in the next.
             Do While Trim(Str(Year(E))) & Strings.Right("00" & Trim(Str(Month(E))), 2) <= yy.Text & mm.Text
-                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", 6, E)))), 2))
+                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 6, E)))), 2))
                 E = DateAdd("d", 7, E)
             Loop
         End If
@@ -244,7 +244,7 @@ Err_Renamed:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
     End Sub
     Private Sub Hodaylist_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs)
-        LogDay = Trim(Str(Year(e.End))) & "-" & Strings.Right("00" & Trim(Str(Month(e.End))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(e.End))), 2)
+        LogDay = Trim(Str(Year(e.End))) & "-" & Strings.Right("00" & Trim(Str(Month(e.End))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(e.End))), 2)
     End Sub
 
     Private Sub Hodaylist_DateChanged(sender As System.Object, e As System.Windows.Forms.DateRangeEventArgs)
@@ -265,7 +265,7 @@ Err_Renamed:
             Dim E As Date
             E = DateAdd("d", aa, yy.Text & "-" & mm.Text & "-01")
             Do While Trim(Str(Year(E))) & Strings.Right("00" & Trim(Str(Month(E))), 2) <= yy.Text & mm.Text
-                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", 6, E)))), 2))
+                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 6, E)))), 2))
                 E = DateAdd("d", 7, E)
             Loop
             downmach()
@@ -286,7 +286,7 @@ Err_Renamed:
             Dim E As Date
             E = DateAdd("d", aa, yy.Text & "-" & mm.Text & "-01")
             Do While Trim(Str(Year(E))) & Strings.Right("00" & Trim(Str(Month(E))), 2) <= yy.Text & mm.Text
-                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(DateAdd("d", 6, E)))), 2))
+                Grid1.Rows.Add(Trim(Str(Year(E))) & "-" & Strings.Right("00" & Trim(Str(Month(E))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(E))), 2), Trim(Str(Year(DateAdd("d", 6, E)))) & "-" & Strings.Right("00" & Trim(Str(Month(DateAdd("d", 6, E)))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 6, E)))), 2))
                 E = DateAdd("d", 7, E)
             Loop
             downmach()
@@ -338,8 +338,8 @@ Err_Renamed:
         Dim endday As Date = DateAdd("d", 1, CDate(enddate.Text))
         ' The year is converted to the Minguo year and its last two digits are kept. Example: week
         ' 2017-04-03..2017-04-09 gives begYYMMDD "060403" and endYYMMDD "060410".
-        begYYMMDD = Strings.Right("00" & Trim(Str(Year(begdate.Text) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(begdate.Text))), 2) & Strings.Right("00" & Trim(Str(Day(begdate.Text))), 2)
-        endYYMMDD = Strings.Right("00" & Trim(Str(Year(endday) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(endday))), 2) & Strings.Right("00" & Trim(Str(Day(endday))), 2)
+        begYYMMDD = Strings.Right("00" & Trim(Str(Year(begdate.Text) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(begdate.Text))), 2) & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(begdate.Text))), 2)
+        endYYMMDD = Strings.Right("00" & Trim(Str(Year(endday) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(endday))), 2) & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(endday))), 2)
         SQL = "select * from be1w where pl1no=? and bh1lst>? and bh1lst<=? and (be1fno='01' or be1fno=?)"
         SQLConnCom = New Data.Odbc.OdbcCommand(SQL, SQLConn)
         SQLConnCom.Parameters.AddWithValue("?", "" & Brano)
@@ -458,8 +458,8 @@ Err_Renamed:
         Dim begYYMMDD As String
         Dim endYYMMDD As String
         Dim endday As Date = DateAdd("d", 1, CDate(enddate.Text))
-        begYYMMDD = Strings.Right("00" & Trim(Str(Year(begdate.Text) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(begdate.Text))), 2) & Strings.Right("00" & Trim(Str(Day(begdate.Text))), 2)
-        endYYMMDD = Strings.Right("00" & Trim(Str(Year(endday) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(endday))), 2) & Strings.Right("00" & Trim(Str(Day(endday))), 2)
+        begYYMMDD = Strings.Right("00" & Trim(Str(Year(begdate.Text) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(begdate.Text))), 2) & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(begdate.Text))), 2)
+        endYYMMDD = Strings.Right("00" & Trim(Str(Year(endday) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(endday))), 2) & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(endday))), 2)
         RfConn = New Data.Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
         For i As Integer = 0 To Grid2.Rows.Count - 1

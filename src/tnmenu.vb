@@ -17,6 +17,7 @@ Public Class tnmenu
     Public WinGift_Str As String
     Public RFreader_Str As String
     Public Key_Index As Integer
+    Public EL As Integer
     ''' <summary>
     ''' 100001 rows by 6 columns, filled at Load from machcurr in the order machno, machine, machid,
     ''' machser, machfl, unpri. A machcurr with more rows than that makes the load loop throw.

@@ -37,7 +37,7 @@ Partial Public Class transfer
 
         ' Each part is padded to two digits, so 9:05:07 becomes "09:05:07".
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         overtime.Text = LogDay & " " & LogTime
         byy.Text = Trim(Str(byy.Text))
         ' Month and day are padded to two digits so that bYYMMDD matches the vdate text used in

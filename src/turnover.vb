@@ -56,7 +56,7 @@ Public Class turnover
         Dim ComPort = My.Computer.Ports.OpenSerialPort("COM" & Trim(Str(COM_Port)))
         ' Time and date are taken at send time and zero-padded, e.g. 9:05:03 becomes "09:05:03".
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         TextBox2.Text = bDataOut(0) & " " & bDataOut(1) & " " & bDataOut(2) & " " & bDataOut(3)
         With ComPort
             .BaudRate = 9600

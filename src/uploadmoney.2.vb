@@ -80,7 +80,7 @@ Partial Public Class uploadmoney
         End If
         ' Each part is zero-padded to two digits, e.g. 9:05:07 becomes "09:05:07".
         LogTime = Strings.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Strings.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today()))) & "-" & Strings.Right("00" & Trim(Str(Month(Today()))), 2) & "-" & Strings.Right("00" & Trim(Str(Day(Today()))), 2)
+        LogDay = Trim(Str(Year(Today()))) & "-" & Strings.Right("00" & Trim(Str(Month(Today()))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today()))), 2)
         overtime.Text = LogDay & " " & LogTime
         INtranet2Str = tnmenu.INtraNet2_Str
         INtranetStr = tnmenu.INtraNet_Str
@@ -92,7 +92,7 @@ Partial Public Class uploadmoney
 
         byy.Text = Trim(Str(Year(Today())))
         bmm.Text = Strings.Right("00" & Trim(Str(Month(Today()))), 2)
-        bdd.Text = Strings.Right("00" & Trim(Str(Day(Today()))), 2)
+        bdd.Text = Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today()))), 2)
         ' The day is always reset to the first of the month, whatever today's date is.
         bdd.Text = "01"
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & bdd.Text
@@ -112,7 +112,7 @@ Partial Public Class uploadmoney
             If IsDate(rs.Item("usetime")) = True Then
                 ' This uses the same ROC two-digit year form as the default above, plus MMDD and
                 ' "01". For example, 2017-03-31 gives "06033101".
-                LUseTime = Strings.Right("00" & Trim(Str(Year(rs.Item("usetime")) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(rs.Item("usetime")))), 2) & Strings.Right("00" & Trim(Str(Day(rs.Item("usetime")))), 2) & "01"
+                LUseTime = Strings.Right("00" & Trim(Str(Year(rs.Item("usetime")) - 1911)), 2) & Strings.Right("00" & Trim(Str(Month(rs.Item("usetime")))), 2) & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs.Item("usetime")))), 2) & "01"
 
             End If
         End If

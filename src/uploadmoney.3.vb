@@ -34,8 +34,8 @@ Partial Public Class uploadmoney
             Panel1.Enabled = False
             ' Every row inserted below gets this one zero-padded stamp, so all rows from a run
             ' share the same vtime. For example, 9:05:03 becomes "09:05:03".
-            LogTime = Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-            LogDay = Trim(Str(Year(Today))) + "-" + Right("00" + Trim(Str(Month(Today))), 2) + "-" + Right("00" + Trim(Str(Day(Today))), 2)
+            LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
+            LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
             overtime.Text = LogDay + " " + LogTime
 
             RfConn = New OdbcConnection(RFreaderStr)
@@ -61,7 +61,7 @@ Partial Public Class uploadmoney
             closs.Text = 0
 
 
-            CHYYMMDD = Right("00" + Trim(Str(Val(byy.Text) - 1911)), 2) + bmm.Text + bdd.Text
+            CHYYMMDD = Microsoft.VisualBasic.Right("00" + Trim(Str(Val(byy.Text) - 1911)), 2) + bmm.Text + bdd.Text
             ' Kindno '3' rows for this date and kind are cleared first, so running the transfer
             ' again replaces them instead of adding duplicates.
             SQL = "delete from coinin where  kindcoin=? and vdate=? and kindno='3'"

@@ -61,7 +61,7 @@ Public Class userid
             usercode.Text = rs("code")
             ' This overwrites LogDay with the row's date as year-month-day with two-digit month
             ' and day, for example month 3 becomes "03".
-            LogDay = Trim(Str(Year(rs("date")))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(rs("date")))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(rs("date")))), 2)
+            LogDay = Trim(Str(Year(rs("date")))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(rs("date")))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(rs("date")))), 2)
 
 
             ' A flag is ticked only when the stored value equals 1. Any other value leaves it
@@ -222,7 +222,7 @@ Public Class userid
         RFreaderStr = tnmenu.RFreader_Str
 
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
@@ -284,7 +284,7 @@ Public Class userid
         cname.Text = ""
         usercode.Text = ""
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
-        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Day(Today))), 2)
+        LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         GroupBox1.Enabled = True
         GroupBox2.Enabled = False
         Grid1.Enabled = False

@@ -1,0 +1,3 @@
+Public Class adjout
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class atmreport
+    Inherits System.Windows.Forms.Form
+End Class

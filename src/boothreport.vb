@@ -1,0 +1,3 @@
+Public Class boothreport
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class freereport
+    Inherits System.Windows.Forms.Form
+End Class

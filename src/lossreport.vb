@@ -1,0 +1,3 @@
+Public Class lossreport
+    Inherits System.Windows.Forms.Form
+End Class

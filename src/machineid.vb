@@ -1,0 +1,3 @@
+Public Class machineid
+    Inherits System.Windows.Forms.Form
+End Class

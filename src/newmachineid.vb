@@ -1,0 +1,3 @@
+Public Class newmachineid
+    Inherits System.Windows.Forms.Form
+End Class

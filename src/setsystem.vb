@@ -1,0 +1,3 @@
+Public Class setsystem
+    Inherits System.Windows.Forms.Form
+End Class
