@@ -1,9 +1,22 @@
 #!/bin/bash
-# Starts MariaDB, loads the program's databases and writes the ODBC DSNs (run as root).
+# Installs what the program needs on Debian, starts MariaDB and CUPS (with the PDF printer),
+# loads the program's databases and writes the ODBC DSNs. Run as root.
 set -e
 cd "$(dirname "$0")/.."
+PACKAGES="mono-complete xvfb mariadb-server unixodbc odbc-mariadb cups printer-driver-cups-pdf poppler-utils fonts-arphic-uming socat"
+if ! dpkg -s $PACKAGES >/dev/null 2>&1; then
+    apt-get update -qq
+    DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $PACKAGES >/dev/null
+fi
+which dotnet >/dev/null || { echo "the .NET SDK is needed to build"; exit 1; }
 service mariadb start >/dev/null
+service cups start >/dev/null
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
+lpadmin -d PDF
+mkdir -p ~/PDF
 mysql -e "CREATE USER IF NOT EXISTS 'rf'@'localhost' IDENTIFIED BY 'rf'; GRANT ALL ON *.* TO 'rf'@'localhost'; FLUSH PRIVILEGES;"
+# The code writes empty text boxes into integer columns, as the MySQL it was written for allowed.
+mysql -e "SET GLOBAL sql_mode='NO_ENGINE_SUBSTITUTION'"
 mysql -e "DROP DATABASE IF EXISTS rfreader"
 mysql < db/rfreader.sql
 cat > /etc/odbc.ini <<INI
