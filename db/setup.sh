@@ -3,7 +3,7 @@
 # loads the program's databases and writes the ODBC DSNs. Run as root.
 set -e
 cd "$(dirname "$0")/.."
-PACKAGES="mono-complete xvfb mariadb-server unixodbc odbc-mariadb cups printer-driver-cups-pdf poppler-utils fonts-arphic-uming socat"
+PACKAGES="mono-complete xvfb mariadb-server unixodbc odbc-mariadb cups printer-driver-cups-pdf poppler-utils fonts-arphic-uming socat libopencc1.1 libopencc-data"
 if ! dpkg -s $PACKAGES >/dev/null 2>&1; then
     apt-get update -qq
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $PACKAGES >/dev/null
@@ -14,17 +14,34 @@ service cups start >/dev/null
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
 lpadmin -d PDF
 mkdir -p ~/PDF
+# Mono draws no Chinese in a font that lacks it, and the screens' grids use Arial.
+cat > /etc/fonts/local.conf <<FC
+<?xml version="1.0"?>
+<fontconfig>
+  <alias binding="same"><family>Arial</family><prefer><family>AR PL UMing TW</family></prefer></alias>
+</fontconfig>
+FC
 mysql -e "CREATE USER IF NOT EXISTS 'rf'@'localhost' IDENTIFIED BY 'rf'; GRANT ALL ON *.* TO 'rf'@'localhost'; FLUSH PRIVILEGES;"
 # The code writes empty text boxes into integer columns, as the MySQL it was written for allowed.
 mysql -e "SET GLOBAL sql_mode='NO_ENGINE_SUBSTITUTION'"
 mysql -e "DROP DATABASE IF EXISTS rfreader"
 mysql < db/rfreader.sql
+mysql < stubs/wingift.sql
 cat > /etc/odbc.ini <<INI
 [rfreader]
 Driver=MariaDB Unicode
 Server=localhost
 Socket=/run/mysqld/mysqld.sock
 Database=rfreader
+User=rf
+Password=rf
+Charset=utf8mb4
+
+[WINGIFT]
+Driver=MariaDB Unicode
+Server=localhost
+Socket=/run/mysqld/mysqld.sock
+Database=wingift
 User=rf
 Password=rf
 Charset=utf8mb4

@@ -1,5 +1,3 @@
-Imports System.Globalization
-
 ''' <summary>
 ''' Program messages by key: English for language "E", Traditional Chinese otherwise
 ''' (resource RENVODOR.msgen and its zh-TW counterpart), and a slice of a text for the prints.
@@ -7,9 +5,9 @@ Imports System.Globalization
 Module GetLanguage
     Public Function GetLang(ByVal Lang As String, ByVal Key As String) As String
         If Lang = "E" Then
-            Return My.Resources.msgen.ResourceManager.GetString(Key, New CultureInfo("en"))
+            Return My.Resources.msgen.ResourceManager.GetString(Key, New Globalization.CultureInfo("en"))
         End If
-        Return My.Resources.msgen.ResourceManager.GetString(Key, New CultureInfo("zh-TW"))
+        Return My.Resources.msgen.ResourceManager.GetString(Key, New Globalization.CultureInfo("zh-TW"))
     End Function
 
     ''' <summary>Characters First to Last (1-based) of Text; a grid cell value may be passed.</summary>

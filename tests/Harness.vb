@@ -16,12 +16,17 @@ Module Harness
     Sub Main(ByVal Args() As String)
         Pump.Start()
         Dim Tests As New List(Of KeyValuePair(Of String, Action))
+        ' StartTests shows the menu, so it runs first; each other module of tests adds its own.
         StartTests.Add(Tests)
+        For Each M In GetType(Harness).Assembly.GetTypes().Where(Function(X) X.Name.EndsWith("Tests") AndAlso X.Name <> "StartTests").OrderBy(Function(X) X.Name)
+            M.GetMethod("Add").Invoke(Nothing, New Object() {Tests})
+        Next
         For Each T In Tests
             If Args.Length > 0 AndAlso Not T.Key.Contains(Args(0)) Then Continue For
             Messages.Clear()
             Answers.Clear()
             Try
+                If Not T.Key.StartsWith("start:") AndAlso Not Menu.Visible Then Menu.Show() : Wait(1500)
                 T.Value.Invoke()
                 Passed += 1
                 Console.WriteLine("PASS " & T.Key)

@@ -67,12 +67,13 @@ Module StartTests
     End Sub
 
     Sub UserPrintsCards()
+        Db("delete from userid where userid='card1'")
+        Db("insert into userid (name,userid,code,opertor) values ('Card Holder','card1','1','User')")
         Dim Before = IO.Directory.GetFiles(PdfFolder).Length
         Login(Menu.Button21, "supervisor", "1127")
         Dim U As userid = OpenForm("userid")
-        Check(U.Grid1.Rows.Count > 0, "no users listed")
-        U.Grid1.Rows(0).Cells(2).Value = 1
+        U.Grid1.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells(0).Value = "card1").Cells(2).Value = 1
         U.Button5.PerformClick()
-        Check(WaitForPdf(Before).Contains(U.Grid1.Rows(0).Cells(1).Value), "card name not printed")
+        Check(WaitForPdf(Before).Contains("Card Holder"), "card name not printed")
     End Sub
 End Module
