@@ -3,7 +3,7 @@
 # loads the program's databases and writes the ODBC DSNs. Run as root.
 set -e
 cd "$(dirname "$0")/.."
-PACKAGES="mono-complete xvfb mariadb-server unixodbc odbc-mariadb cups printer-driver-cups-pdf poppler-utils fonts-arphic-uming socat libopencc1.1 libopencc-data"
+PACKAGES="mono-complete xvfb mariadb-server unixodbc odbc-mariadb cups printer-driver-cups-pdf poppler-utils fonts-arphic-uming socat libopencc1.1 libopencc-data gcc"
 if ! dpkg -s $PACKAGES >/dev/null 2>&1; then
     apt-get update -qq
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $PACKAGES >/dev/null
