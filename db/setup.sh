@@ -14,11 +14,13 @@ service cups start >/dev/null
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
 lpadmin -d PDF
 mkdir -p ~/PDF
-# Mono draws no Chinese in a font that lacks it, and the screens' grids use Arial.
+# Mono draws no Chinese in a font that lacks it; the screens use Arial and 新細明體 (PMingLiU).
 cat > /etc/fonts/local.conf <<FC
 <?xml version="1.0"?>
 <fontconfig>
   <alias binding="same"><family>Arial</family><prefer><family>AR PL UMing TW</family></prefer></alias>
+  <alias binding="same"><family>新細明體</family><prefer><family>AR PL UMing TW</family></prefer></alias>
+  <alias binding="same"><family>PMingLiU</family><prefer><family>AR PL UMing TW</family></prefer></alias>
 </fontconfig>
 FC
 mysql -e "CREATE USER IF NOT EXISTS 'rf'@'localhost' IDENTIFIED BY 'rf'; GRANT ALL ON *.* TO 'rf'@'localhost'; FLUSH PRIVILEGES;"
