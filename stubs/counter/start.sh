@@ -9,6 +9,8 @@ HERE=$(cd "$(dirname "$0")" && pwd)
 gcc -shared -fPIC -o "$HERE/ptyioctl.so" "$HERE/ptyioctl.c" -ldl
 dotnet build "$HERE/CoinCounter.vbproj" -c Release -v q -nologo >/dev/null
 pkill -f "socat pty,link=$DIR/COM" || true
+# The links outlive this script: they keep none of its caller's open files (pipes, locks).
+for FD in $(ls /proc/$$/fd); do [ "$FD" -gt 2 ] && eval "exec $FD>&-" 2>/dev/null; done
 for PORT in $(mysql -N -e 'select tncomport, tnbcomport from rfreader.`system`'); do
     [ "$PORT" -gt 0 ] || continue
     [ -f "$DIR/COM$PORT.count" ] || echo 0 > "$DIR/COM$PORT.count"
