@@ -172,7 +172,7 @@ Public Class boothin
         RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
         rs = RFConnCom.ExecuteReader
         While rs.Read
-            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
         End While
         rs.Close()
         RfConn.Close()
@@ -191,7 +191,7 @@ Public Class boothin
         RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
         rs = RFConnCom.ExecuteReader
         While rs.Read
-            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
         End While
         rs.Close()
         RfConn.Close()
@@ -289,7 +289,7 @@ Public Class boothin
         RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
         rs = RFConnCom.ExecuteReader
         While rs.Read
-            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+            Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
         End While
         rs.Close()
         RfConn.Close()
@@ -562,7 +562,7 @@ Public Class boothin
         ' Items must be a three-character code, one separator character, then the name:
         ' "001-Cashier" gives "001" and "Cashier".
         machno.Text = Mid(boothno.Text, 1, 3)
-        machine.Text = Mid(boothno.Text, 5, Len(boothno.Text) - 4)
+        machine.Text = Mid(boothno.Text, 5)
     End Sub
 
     Private Sub MachList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MachList.Click

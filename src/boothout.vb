@@ -292,7 +292,7 @@ Public Class boothout
         RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
         rs = RFConnCom.ExecuteReader
         Do While rs.Read
-            Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+            Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
         Loop
         rs.Close()
         RfConn.Close()
@@ -737,7 +737,7 @@ Public Class boothout
 		RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
 		rs = RFConnCom.ExecuteReader
 		Do While rs.Read
-			Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+			Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
 		Loop
 		rs.Close()
 		RfConn.Close()
@@ -765,7 +765,7 @@ Public Class boothout
 		RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
 		rs = RFConnCom.ExecuteReader
 		Do While rs.Read
-			Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+			Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
 		Loop
 		rs.Close()
 		RfConn.Close()
