@@ -1,3 +1,7 @@
+''' <summary>
+''' The machine master under the name the hidden menu group opens (tnmenu Button42): the same
+''' screen as machineid, whose designer and resources it uses.
+''' </summary>
 Public Class newmachineid
-    Inherits System.Windows.Forms.Form
+    Inherits machineid
 End Class
