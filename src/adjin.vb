@@ -141,7 +141,7 @@ Public Class adjin
             RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             Do While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             Loop
             rs.Close()
             RfConn.Close()
@@ -162,7 +162,7 @@ Public Class adjin
             RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             Do While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             Loop
             rs.Close()
             RfConn.Close()
@@ -247,7 +247,7 @@ Public Class adjin
             RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             Do While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             Loop
             rs.Close()
             RfConn.Close()

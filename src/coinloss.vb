@@ -120,7 +120,7 @@ Public Class coinloss
         While rs.Read
             ' Value order sets the grid column order: 0 vdate, 1 machno, 2 machine, 3 coinbox, 4
             ' coinqty, 5 userid, 6 vtime, 7 kindcoin, 8 kindno. The edit code depends on indexes
-            ' 3, 4 and 6.
+            ' 3, 4, 6 and 7.
             Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
         End While
         rs.Close()
@@ -172,7 +172,7 @@ Public Class coinloss
             rs = RFConnCom.ExecuteReader()
 
             While rs.Read
-                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -198,7 +198,7 @@ Public Class coinloss
             rs = RFConnCom.ExecuteReader()
 
             While rs.Read
-                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -534,10 +534,11 @@ Public Class coinloss
 
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("coinbox", CStr(Val(TextBox1.Text)))
-                    ' vtime from grid column 6 is the row key, together with kindno and kindcoin.
+                    ' vtime from grid column 6 is the row key, together with kindno and the row's
+                    ' kindcoin (column 7), as the grid lists both kinds.
                     RFConnCom.Parameters.AddWithValue("vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
                     RFConnCom.Parameters.AddWithValue("kindno", Kindno)
-                    RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
+                    RFConnCom.Parameters.AddWithValue("kindcoin", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
 
@@ -554,7 +555,7 @@ Public Class coinloss
                     RFConnCom.Parameters.AddWithValue("coinqty", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
                     RFConnCom.Parameters.AddWithValue("kindno", Kindno)
-                    RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
+                    RFConnCom.Parameters.AddWithValue("kindcoin", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
 

@@ -148,7 +148,7 @@ SHOW:
         RFConnCom.Parameters.AddWithValue("?", Kindno)
         rs = RFConnCom.ExecuteReader
         Do While rs.Read
-            Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+            Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             '-----------顯示代幣拒入登錄的搬幣資料---------
         Loop
         rs.Close()
@@ -173,7 +173,7 @@ SHOW:
         RFConnCom.Parameters.AddWithValue("?", Kindno)
         rs = RFConnCom.ExecuteReader
         Do While rs.Read
-            Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+            Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             '-----------顯示代幣拒入登錄的搬幣資料---------
         Loop
         rs.Close()
@@ -230,6 +230,7 @@ SHOW:
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Result = MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "swtokenyesno"), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, GetLanguage.GetLang(tnmenu.Lang_X, "swtoken"))
+        If Result = MsgBoxResult.No Then Exit Sub
         If Kindcoin = "*" Then
             Kind.Text = GetLanguage.GetLang(tnmenu.Lang_X, "silvertoken")
             Kind.BackColor = Color.Silver
@@ -477,14 +478,13 @@ SHOW:
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
                     ' vtime from grid column 6 identifies the row, together with Kindno and the
-                    ' currently selected Kindcoin. Switching between gold and silver changes which
-                    ' rows an edit can reach.
+                    ' row's own kindcoin (column 7), as the grid lists both kinds.
                     SQL = "update coinout set coinbox=? where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("?", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
                     RFConnCom.Parameters.AddWithValue("?", Kindno)
-                    RFConnCom.Parameters.AddWithValue("?", Kindcoin)
+                    RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
                     ' The grid shows the text as typed, while the database gets the Val form.
@@ -498,7 +498,7 @@ SHOW:
                     RFConnCom.Parameters.AddWithValue("?", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
                     RFConnCom.Parameters.AddWithValue("?", Kindno)
-                    RFConnCom.Parameters.AddWithValue("?", Kindcoin)
+                    RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text

@@ -520,7 +520,8 @@ Public Class machout
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
-                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = ""
+                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                     Else
                         MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                     End If

@@ -210,7 +210,7 @@ Public Class newin
             RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -531,7 +531,7 @@ Public Class newin
             RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -555,7 +555,7 @@ Public Class newin
             RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
             rs = RFConnCom.ExecuteReader()
             While rs.Read()
-                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"), rs.Item("machser"), rs.Item("machid"), rs.Item("machfl"))
+                Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
             End While
             rs.Close()
             RfConn.Close()

@@ -199,7 +199,7 @@ Public Class newout
             RFConnCom.Parameters.AddWithValue("vdate", vdate.Text)
             rs = RFConnCom.ExecuteReader
             While rs.Read
-                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -571,7 +571,7 @@ Public Class newout
             RFConnCom.Parameters.AddWithValue("vdate", vdate.Text)
             rs = RFConnCom.ExecuteReader
             While rs.Read
-                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             End While
             rs.Close()
             RfConn.Close()
@@ -593,7 +593,7 @@ Public Class newout
             RFConnCom.Parameters.AddWithValue("vdate", vdate.Text)
             rs = RFConnCom.ExecuteReader
             While rs.Read
-                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"), rs("machser"), rs("machid"), rs("machfl"))
+                Grid1.Rows.Add(rs("vdate"), rs("machno"), rs("machine"), rs("coinbox"), rs("coinqty"), rs("userid"), rs("vtime"), rs("kindcoin"), rs("kindno"))
             End While
             rs.Close()
             RfConn.Close()
