@@ -279,7 +279,6 @@ Partial Class cashmoney
         '
         'readmeter
         '
-        Me.readmeter.Controls.Add(Me.TextBox1)
         Me.readmeter.Controls.Add(Me.Label8)
         Me.readmeter.Controls.Add(Me.userid)
         Me.readmeter.Controls.Add(Me.Label9)
@@ -738,6 +737,7 @@ Partial Class cashmoney
         resources.ApplyResources(Me, "$this")
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Button7)
         Me.Controls.Add(Me.Button6)
         Me.Controls.Add(Me.Button5)

@@ -438,7 +438,6 @@ Public Class cashmoney
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
-                    RfConn.Close()
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = rs!machine
                 End If
@@ -766,7 +765,6 @@ Public Class cashmoney
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = rs!machine
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(4).Value = rs!machser
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value = rs!machid
-                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = rs!machine
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = rs!machfl
                     Else : MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgseekerror"), MsgBoxStyle.OkOnly, "Error")
                     End If

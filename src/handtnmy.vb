@@ -145,8 +145,8 @@ Public Class handtnmy
         Dim i As Integer
         Dim j As Integer
 
-        ' The save runs only while RfConn reports Open; in any other state the click does nothing.
-        If Not RfConn.State = ConnectionState.Open Then
+        ' While RfConn is open another handler is mid-query, so the click does nothing.
+        If RfConn.State = ConnectionState.Open Then
         Else
             LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
             LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)

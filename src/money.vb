@@ -915,7 +915,6 @@ Public Class money
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = rs("machine")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(4).Value = rs("machser")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value = rs("machid")
-                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = rs("machine")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = rs("machfl")
                     Else
                         MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgseekerror"), MsgBoxStyle.OkOnly, "Error")
