@@ -5,5 +5,6 @@ cd "$(dirname "$0")/.."
 bash db/setup.sh
 dotnet build tests/RENVODOR.Tests.vbproj -c Release -v q -nologo
 cd tests/bin/Release/net48
-PRELOAD=$(bash ../../../../stubs/counter/start.sh . | tail -1)
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" env LD_PRELOAD="$PRELOAD" mono RENVODOR.Tests.exe "$@"
+gcc -shared -fPIC -O2 -o ../../../../stubs/printfix/gdip-ps-textfix.so ../../../../stubs/printfix/gdip-ps-textfix.c -ldl
+PRELOAD="$(bash ../../../../stubs/counter/start.sh . | tail -1):$(cd ../../../../stubs/printfix && pwd)/gdip-ps-textfix.so"
+MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" env LD_PRELOAD="$PRELOAD" LANG=zh_TW.UTF-8 mono RENVODOR.Tests.exe "$@"
