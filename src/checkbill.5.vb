@@ -127,7 +127,7 @@ Partial Public Class checkbill
             coinTotal = coinTotal + tcol13 * 1000 + tcol14
             ' This splits the running total back into boxes and singles. For example, 12345 gives
             ' 12 boxes and 345.
-            tcol13 = Int(coinTotal / 1000)
+            tcol13 = Fix(coinTotal / 1000)
             tcol14 = coinTotal Mod 1000
             nday.Text = tcol13 * 1000 + tcol14
             ' A row is listed only when some count differs from the previous record. btrueout and
@@ -173,7 +173,7 @@ Partial Public Class checkbill
     End Sub
 
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         dailylist.Visible = False
     End Sub
 

@@ -49,6 +49,7 @@ Partial Class checkbill
         Me.Label52 = New System.Windows.Forms.Label
         Me.csavetotal = New System.Windows.Forms.TextBox
         Me.Button8 = New System.Windows.Forms.Button
+        Me.Button5 = New System.Windows.Forms.Button
         Me.bsavetotal = New System.Windows.Forms.TextBox
         Me.Paycoin = New System.Windows.Forms.DataGridView
         Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -190,6 +191,7 @@ Partial Class checkbill
         Me.dailylist.Controls.Add(Me.Label52)
         Me.dailylist.Controls.Add(Me.csavetotal)
         Me.dailylist.Controls.Add(Me.Button8)
+        Me.dailylist.Controls.Add(Me.Button5)
         Me.dailylist.Controls.Add(Me.bsavetotal)
         Me.dailylist.Controls.Add(Me.Paycoin)
         Me.dailylist.Controls.Add(Me.Label41)
@@ -325,6 +327,14 @@ Partial Class checkbill
         Me.Button8.TabIndex = 159
         Me.Button8.Text = "列印當日明細"
         Me.Button8.UseVisualStyleBackColor = True
+        '
+        'Button5
+        '
+        Me.Button5.Location = New System.Drawing.Point(949, 12)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(48, 40)
+        Me.Button5.Text = "X"
+        Me.Button5.UseVisualStyleBackColor = True
         '
         'bsavetotal
         '
@@ -1921,6 +1931,7 @@ Partial Class checkbill
     Friend WithEvents Label52 As System.Windows.Forms.Label
     Friend WithEvents csavetotal As System.Windows.Forms.TextBox
     Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
     Friend WithEvents bsavetotal As System.Windows.Forms.TextBox
     Friend WithEvents Paycoin As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn

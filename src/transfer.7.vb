@@ -156,7 +156,7 @@ Partial Public Class transfer
             tcol13 = rs("bcoinin") + rs("bboothin") - rs("bboothout") + rs("batmin") - rs("batmout") - rs("bmachout") + rs("bnewin") - rs("bnewout") - rs("bfreeout") - rs("bloss") - bcoinday 'ยอดเหลือเบี้ย
             tcol14 = rs("ccoinin") + rs("cboothin") - rs("cboothout") + rs("catmin") - rs("catmout") - rs("cmachout") + rs("cnewin") - rs("cnewout") - rs("cfreeout") - rs("closs") - ccoinday 'ยอดเหลือเหรียญ
             loss = loss + (tcol13 * 1000) + tcol14
-            tcol13 = Int(loss / 1000)
+            tcol13 = Fix(loss / 1000)
             tcol14 = loss Mod 1000
             nday.Text = (tcol13 * 1000) + tcol14
             ' A row is listed only if at least one amount differs from the previous record.
@@ -190,5 +190,10 @@ Partial Public Class transfer
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         dailylist.Visible = False
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Listcheck = 1
+        checklist()
     End Sub
 End Class

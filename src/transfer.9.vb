@@ -140,7 +140,7 @@ Partial Public Class transfer
             runTotal = runTotal + (tcol13 * 1000) + tcol14
             ' runTotal is split back into boxes and loose tokens: 3250 gives 3 boxes and 250
             ' tokens.
-            tcol13 = Int(runTotal / 1000)
+            tcol13 = Fix(runTotal / 1000)
             tcol14 = runTotal Mod 1000
             nday.Text = tcol13 * 1000 + tcol14
 
