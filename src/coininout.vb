@@ -206,11 +206,9 @@ Public Class coininout
             End If
 
             ' Transfers dated before the start day are added to the carried stock. The first row
-            ' on or after the start day fixes the opening balance and ends the loop. realtotal is
-            ' set only in this branch.
+            ' on or after the start day ends the loop; the stock carried so far is the opening
+            ' balance.
             If rs.Item("vdate") >= bYYMMDD Then
-                realtotal = finaltotal
-                TextBox2.Text = realtotal
                 Exit Do
             Else
                 tcol13 = rs.Item("bcoinin") + rs.Item("bboothin") - rs.Item("bboothout") + rs.Item("batmin") - rs.Item("batmout") - rs.Item("bmachout") + rs.Item("bnewin") - rs.Item("bnewout") - rs.Item("bfreeout") - rs.Item("bloss")
@@ -223,6 +221,8 @@ Public Class coininout
 
         Loop
         rs.Close()
+        realtotal = finaltotal
+        TextBox2.Text = realtotal
         '----------------------------------------------
         SQL = "select * from coinout where vdate>=? and vdate<=? and  kindcoin=? and (coinbox<>'0' or coinqty<>'0') order by vdate,vtime "
         RFConnCom = New OdbcCommand(SQL, RfConn)

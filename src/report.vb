@@ -107,10 +107,9 @@ Public Class report
         End If
         rs.Close()
 
-        ' This first load groups without coinno and adds only four cells per row. Grid1 column 4
-        ' therefore stays empty until Button1 reloads, and a double-click then binds an empty
-        ' coinno.
-        SQL = "select vdate,overtime,sum(coinqty) total,kindcoin,cash,ban from money where vdate between ? and ? and overtime<>'' and kindcoin=? group by vdate,cash,ban,overtime"
+        ' One Grid1 row per coinno, vdate, cash, ban and overtime, as Button1 lists them; cell 4
+        ' (coinno) is the key a double-click loads the detail rows with.
+        SQL = "select vdate,overtime,sum(coinqty) total,kindcoin,cash,ban,coinno from money where vdate between ? and ? and overtime<>'' and kindcoin=? group by coinno,vdate,cash,ban,overtime"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("@bdate", bYYMMDD)
         RFConnCom.Parameters.AddWithValue("@edate", eYYMMDD)
@@ -128,6 +127,11 @@ Public Class report
                 If tnmenu.Lang_X <> "E" Then
                     Kind = "現金"
                 End If
+            ElseIf rs("cash") = "2" Then
+                Kind = "E-Token"
+                If tnmenu.Lang_X <> "E" Then
+                    Kind = "電子幣"
+                End If
             Else
                 Kind = "TOKEN"
                 If tnmenu.Lang_X <> "E" Then
@@ -138,7 +142,7 @@ Public Class report
                 Kind = Kind & "#"
             End If
             KNo = KNo + 1
-            Grid1.Rows.Add(rs("vdate"), rs("total"), rs("overtime"), Kind)
+            Grid1.Rows.Add(rs("vdate"), rs("total"), rs("overtime"), Kind, rs("coinno"))
             ' After the loop, edate holds the vdate of the last listed row.
             edate.Text = rs("vdate")
         Loop
@@ -586,10 +590,9 @@ Public Class report
             KNo = 0
             Do While rs.Read()
                 KNo = KNo + 1
-                ' This reload fills only the first nine columns, in a different order from
-                ' Grid1_DoubleClick: 3 machine, 4 begmeter, 5 endmeter, 6 coinqty, 7 vtime, 8
-                ' overtime. It also has no kindcoin or coinno filter.
-                Grid2.Rows.Add(KNo, rs("vdate"), rs("machno"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("overtime"))
+                ' The reload keeps Grid1_DoubleClick's column positions, which the edits, export
+                ' and printing read. It has no kindcoin or coinno filter.
+                Grid2.Rows.Add(KNo, rs("vdate"), rs("machno"), rs("machser"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("editok"), rs("cash"), rs("unpri"), rs("bi1range"), rs("userid"), rs("coinno"), rs("dataser"))
             Loop
             rs.Close()
             RfConn.Close()
