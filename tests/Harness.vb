@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Runs the program as it starts itself (the default instance tnmenu shown first) and drives its
 ''' screens on the one UI thread. Message boxes are answered by a timer that records their text.
@@ -52,7 +50,7 @@ Module Harness
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
             If F.GetType.Name <> "MessageBoxForm" OrElse Not F.Visible Then Continue For
             Dim Text As String = ""
-            For Each Fi In F.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each Fi In F.GetType.GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 If Fi.FieldType Is GetType(String) AndAlso Fi.Name.Contains("text") Then Text = Fi.GetValue(F)
             Next
             Messages.Add(Text)
