@@ -17,19 +17,6 @@ Module BoothTests
         Tests.Add(New KeyValuePair(Of String, Action)("atmmoney: bad date on the keypad refused", AddressOf AtmMoneyBadDate))
     End Sub
 
-    ''' <summary>Presses a key in a control, as the keyboard would.</summary>
-    Sub Press(ByVal C As Control, ByVal Key As Char)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, New Object() {New KeyPressEventArgs(Key)})
-        Wait(100)
-    End Sub
-
-    ''' <summary>Double-clicks a grid cell, as the mouse would.</summary>
-    Sub DoubleClickCell(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Col As Integer)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {EventArgs.Empty})
-        Wait(100)
-    End Sub
-
     Sub BoothOutSaves()
         Login(Menu.Button9, "supervisor", "1127")
         Dim Day = CType(OpenForm("boothout"), boothout).vdate.Text

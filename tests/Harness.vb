@@ -114,6 +114,41 @@ Module Harness
         Return Text
     End Function
 
+    ''' <summary>Clicks a print button, answers "是否預覽" with No and the print dialog with OK; returns the PDF's text.</summary>
+    Function PrintSheet(ByVal PrintButton As Button) As String
+        Dim Before = IO.Directory.GetFiles(PdfFolder).Length
+        Dim Ok As New Timer With {.Interval = 200}
+        AddHandler Ok.Tick, Sub()
+                                For Each D As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    If D.Text = "Print" AndAlso D.Visible Then D.DialogResult = DialogResult.OK : Ok.Stop()
+                                Next
+                            End Sub
+        Ok.Start()
+        Answer(DialogResult.No)
+        PrintButton.PerformClick()
+        Ok.Stop()
+        Check(Messages.Contains("是否預覽"), "no preview question")
+        Return WaitForPdf(Before)
+    End Function
+
+    ''' <summary>Presses a key in a control, as the keyboard would.</summary>
+    Sub Press(ByVal C As Control, ByVal Key As Char)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, New Object() {New KeyPressEventArgs(Key)})
+        Wait(100)
+    End Sub
+
+    ''' <summary>Double-clicks a grid cell, as the mouse would.</summary>
+    Sub DoubleClickCell(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Col As Integer)
+        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {EventArgs.Empty})
+        Wait(100)
+    End Sub
+
+    ''' <summary>A grid row's cell values joined by "|".</summary>
+    Function Cells(ByVal Grid As DataGridView, ByVal Row As Integer) As String
+        Return String.Join("|", Grid.Rows(Row).Cells.Cast(Of DataGridViewCell).Select(Function(C) C.Value & ""))
+    End Function
+
     Function Db(ByVal Sql As String, ByVal ParamArray Values() As Object) As Object
         Using Conn As New OdbcConnection("DSN=rfreader")
             Conn.Open()

@@ -26,18 +26,6 @@ Module MeterTests
         Return IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "COM" & Port & ".count")).Trim
     End Function
 
-    ''' <summary>Types a key into a box, as the keyboard would.</summary>
-    Sub Press(ByVal Box As Control, ByVal Key As Char)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, New Object() {New KeyPressEventArgs(Key)})
-        Wait(100)
-    End Sub
-
-    Sub DoubleClickCell(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Col As Integer)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {EventArgs.Empty})
-        Wait(100)
-    End Sub
-
     ''' <summary>A fresh start: no open readings, the machines M1/01 and M2/02 in machcurr.</summary>
     Sub Fresh()
         Db("delete from money where overtime=''")

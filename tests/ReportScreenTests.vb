@@ -31,27 +31,6 @@ Module ReportScreenTests
         Return F.Controls.Find(Name, True)(0)
     End Function
 
-    ''' <summary>Prints the report through the print dialog (answered OK) and returns the PDF's text.</summary>
-    Function PrintReport(ByVal F As Form) As String
-        Dim Before = IO.Directory.GetFiles(PdfFolder).Length
-        Dim Ok As New Timer With {.Interval = 200}
-        AddHandler Ok.Tick, Sub()
-                                For Each D As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                    If D.Text = "Print" AndAlso D.Visible Then D.DialogResult = DialogResult.OK : Ok.Stop()
-                                Next
-                            End Sub
-        Ok.Start()
-        Answer(DialogResult.No)
-        CType(Ctl(F, "Button2"), Button).PerformClick()
-        Ok.Stop()
-        Check(Messages.Contains("是否預覽"), "no preview question")
-        Return WaitForPdf(Before)
-    End Function
-
-    Function Cells(ByVal Grid As DataGridView, ByVal Row As Integer) As String
-        Return String.Join("|", Grid.Rows(Row).Cells.Cast(Of DataGridViewCell).Select(Function(C) C.Value & ""))
-    End Function
-
     Sub BoothReportShowsRows()
         Store("coinout", "1", "", 2, "001", "兌幣櫃台", 2, 300, "boothA")
         Store("coinout", "1", "", 4, "001", "兌幣櫃台", 1, 50, "boothB")
@@ -63,7 +42,7 @@ Module ReportScreenTests
         Check(F.boxtotal.Text = "3" AndAlso F.qtytotal.Text = "350", "drawn totals: " & F.boxtotal.Text & "/" & F.qtytotal.Text)
         Check(F.Grid2.Rows.Count = 1 AndAlso Cells(F.Grid2, 0).StartsWith("2020-03-03|001|兌幣櫃台|0|120|boothC|"), "returned rows")
         Check(F.xboxtotal.Text = "0" AndAlso F.xqtytotal.Text = "120", "returned totals")
-        Dim Pdf = PrintReport(F)
+        Dim Pdf = PrintSheet(Ctl(F, "Button2"))
         Check(Pdf.Contains("boothA") AndAlso Pdf.Contains("boothB") AndAlso Not Pdf.Contains("boothC"), "print: " & Pdf)
     End Sub
 
@@ -76,7 +55,7 @@ Module ReportScreenTests
         Check(F.boxtotal.Text = "5" AndAlso F.qtytotal.Text = "0", "refill totals")
         Check(F.Grid2.Rows.Count = 1 AndAlso Cells(F.Grid2, 0).StartsWith("2020-03-05|A01|ATM兌幣機|1|200|atmB|"), "return rows")
         Check(F.xboxtotal.Text = "1" AndAlso F.xqtytotal.Text = "200", "return totals")
-        Check(PrintReport(F).Contains("A01-01"), "print lacks the changer")
+        Check(PrintSheet(Ctl(F, "Button2")).Contains("A01-01"), "print lacks the changer")
     End Sub
 
     Sub FreeReportShowsRows()
@@ -85,7 +64,7 @@ Module ReportScreenTests
         Dim F As freereport = Query(Menu.Button4, "freereport", True)
         Check(F.Grid1.Rows.Count = 2 AndAlso Cells(F.Grid1, 0).StartsWith("2020-03-01|02|員工|1|5|freeB|") AndAlso Cells(F.Grid1, 1).StartsWith("2020-03-02|04|公關|0|30|freeA|"), "rows not by code")
         Check(F.boxtotal.Text = "1" AndAlso F.qtytotal.Text = "35", "totals")
-        Dim Pdf = PrintReport(F)
+        Dim Pdf = PrintSheet(Ctl(F, "Button2"))
         Check(Pdf.Contains("freeA") AndAlso Pdf.Contains("freeB"), "print: " & Pdf)
     End Sub
 
@@ -95,6 +74,6 @@ Module ReportScreenTests
         Dim F As lossreport = Query(Menu.Button31, "lossreport", False)
         Check(F.Grid1.Rows.Count = 2 AndAlso Cells(F.Grid1, 1).StartsWith("2020-03-03|05|櫃台|-1|-100|lossB|"), "rows")
         Check(F.boxtotal.Text = "-1" AndAlso F.qtytotal.Text = "-60", "signed totals: " & F.boxtotal.Text & "/" & F.qtytotal.Text)
-        Check(PrintReport(F).Contains("lossB"), "print lacks the surplus row")
+        Check(PrintSheet(Ctl(F, "Button2")).Contains("lossB"), "print lacks the surplus row")
     End Sub
 End Module

@@ -50,10 +50,6 @@ Module ReportTests
         Next
     End Sub
 
-    Function Cells(ByVal Grid As DataGridView, ByVal Row As Integer) As String
-        Return String.Join("|", Grid.Rows(Row).Cells.Cast(Of DataGridViewCell).Select(Function(C) C.Value & ""))
-    End Function
-
     Function FindRow(ByVal Grid As DataGridView, ByVal Start As String) As Integer
         For I = 0 To Grid.Rows.Count - 1
             If Cells(Grid, I).StartsWith(Start) Then Return I
@@ -61,37 +57,12 @@ Module ReportTests
         Throw New Exception("no row " & Start & " in " & String.Join(" / ", Enumerable.Range(0, Grid.Rows.Count).Select(Function(I) Cells(Grid, I))))
     End Function
 
-    ''' <summary>Double-clicks a grid cell as the user does.</summary>
-    Sub DoubleClickCell(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Col As Integer)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {EventArgs.Empty})
-        Wait(100)
-    End Sub
-
     ''' <summary>Types a value into the in-place editor and presses Enter.</summary>
     Sub EnterValue(ByVal Box As TextBox, ByVal Value As String)
         Check(Box.Visible, "editor not shown")
         Box.Text = Value
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, New Object() {New KeyPressEventArgs(ChrW(13))})
-        Wait(100)
+        Press(Box, ChrW(13))
     End Sub
-
-    ''' <summary>Clicks a print button, answers "是否預覽" with No and the print dialog with OK; returns the PDF's text.</summary>
-    Function PrintSheet(ByVal PrintButton As Button) As String
-        Dim Before = IO.Directory.GetFiles(PdfFolder).Length
-        Dim Ok As New Timer With {.Interval = 200}
-        AddHandler Ok.Tick, Sub()
-                                For Each D As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                    If D.Text = "Print" AndAlso D.Visible Then D.DialogResult = DialogResult.OK : Ok.Stop()
-                                Next
-                            End Sub
-        Ok.Start()
-        Answer(DialogResult.No)
-        PrintButton.PerformClick()
-        Ok.Stop()
-        Check(Messages.Contains("是否預覽"), "no preview question")
-        Return WaitForPdf(Before)
-    End Function
 
     Sub ReportListsCollections()
         Dim Ot = "2019-04-02 22:00:00"

@@ -26,12 +26,6 @@ Module VaultTests
         Wait(100)
     End Sub
 
-    ''' <summary>Double-clicks a grid cell.</summary>
-    Sub DoubleClickCell(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Col As Integer)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {EventArgs.Empty})
-    End Sub
-
     Function GridHas(ByVal Grid As DataGridView, ByVal Col As Integer, ByVal Value As String) As Boolean
         Return Grid.Rows.Cast(Of DataGridViewRow).Any(Function(R) "" & R.Cells(Col).Value = Value)
     End Function
