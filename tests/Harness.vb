@@ -77,6 +77,9 @@ Module Harness
             If F.Name <> "tnmenu" AndAlso F.GetType.Name <> "MessageBoxForm" Then F.Close()
         Next
         Wait(200)
+        ' The closed screens' drawing objects are finalized here, while no screen draws (tests/run.sh).
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>Clicks a menu button and logs in through the login pad.</summary>
