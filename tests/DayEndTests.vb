@@ -49,6 +49,7 @@ Module DayEndTests
         Check(F.btrueout.Text = "3" AndAlso F.ctrueout.Text = "800", "counter net: " & F.btrueout.Text & "/" & F.ctrueout.Text)
         Check(F.bmachout.Text = "0" AndAlso F.cmachout.Text = "300", "machine loan: " & F.bmachout.Text & "/" & F.cmachout.Text)
         Check(F.bctotal.Text = "-550", "net: " & F.bctotal.Text)
+        Check(F.bctotal.Width >= F.bctotal.PreferredWidth, "net cut off: " & F.bctotal.Width & " < " & F.bctotal.PreferredWidth)
         Answer(DialogResult.Yes)
         F.Button2.PerformClick()
         Wait()
