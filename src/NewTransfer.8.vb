@@ -17,6 +17,7 @@ Partial Public Class newtransfer
         ClickAddX = 10
         ' The form caption in parentheses serves as the report title.
         g.DrawString("(" + Me.Text + ")", TitleFont, Brushes.Black, 10 + ClickAddX, 20 * RowList)
+        TitleFont.Dispose()
         RowList = RowList + 2
         If 1 = 0 Then
             g.DrawString("開箱日期: " + bYYMMDD, PF, Brushes.Black, 10 + ClickAddX, 20 * RowList)
