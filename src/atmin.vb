@@ -531,15 +531,20 @@ Public Class atmin
                 rs = RFConnCom.ExecuteReader
                 If rs.Read Then
                     TextBox1.Text = tencum.Text
-                    ' This update matches on vtime alone, without kindno or kindcoin.
-                    SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=?"
+                    ' This update matches on vtime together with kindno and kindcoin.
+                    SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("?", TextBox1.Text)
                     ' Cell 6 holds vtime, the value that identifies the saved row.
                     RFConnCom.Parameters.AddWithValue("?", Convert.ToString(Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value))
+                    RFConnCom.Parameters.AddWithValue("?", Kindno)
+                    RFConnCom.Parameters.AddWithValue("?", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
-                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value = TextBox1.Text
                     Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                 Else
                     TextBox1.Text = ""
                     machno.Text = ""
@@ -627,6 +632,7 @@ Public Class atmin
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                        Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                     Else
                         MsgBox("無此機台代碼", 0 + 0, "Error")
                     End If
@@ -642,7 +648,7 @@ Public Class atmin
                     RFConnCom.Parameters.AddWithValue("?", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -653,7 +659,7 @@ Public Class atmin
                     RFConnCom.Parameters.AddWithValue("?", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
 
                 Case 9
                     TextBox1.Text = Trim(TextBox1.Text)
