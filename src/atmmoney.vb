@@ -369,13 +369,18 @@ Public Class atmmoney
                 rs = RFConnCom.ExecuteReader()
                 If rs.Read() Then
                     TextBox1.Text = tencum.Text
-                    SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl=''" & " where vtime=?"
+                    SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl=''" & " where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
+                    RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                    RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value = TextBox1.Text
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                 Else
                     TextBox1.Text = ""
                     machno.Text = ""
@@ -439,15 +444,18 @@ Public Class atmmoney
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     rs = RFConnCom.ExecuteReader()
                     If rs.Read() Then
-                        SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl=''" & " where vtime=?"
+                        SQL = "update coinin set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl=''" & " where vtime=? and kindno=? and kindcoin=?"
                         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                         RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                         RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
+                        RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                        RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                         RFConnCom.ExecuteNonQuery()
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                     Else
                         MsgBox("無此機台代碼", , "Error")
                     End If
@@ -456,21 +464,25 @@ Public Class atmmoney
                 Case 3
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)    '建連線物件
                     RfConn.Open()           '開啟資料庫連線
-                    SQL = "update coinin set coinbox='" & Val(TextBox1.Text) & "' where vtime=?"
+                    SQL = "update coinin set coinbox='" & Val(TextBox1.Text) & "' where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
+                    RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                    RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)    '建連線物件
                     RfConn.Open()           '開啟資料庫連線
-                    SQL = "update coinin set coinqty='" & Val(TextBox1.Text) & "' where vtime=?"
+                    SQL = "update coinin set coinqty='" & Val(TextBox1.Text) & "' where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
+                    RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                    RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 9
                     TextBox1.Text = Trim(TextBox1.Text)
                     SQL = "Select * from machcurr where machno=? and machser=?"
@@ -481,12 +493,14 @@ Public Class atmmoney
                     RFConnCom.Parameters.AddWithValue("@machser", TextBox1.Text)
                     rs = RFConnCom.ExecuteReader()
                     If rs.Read() Then
-                        SQL = "update coinin set machser=?,machid=?,machfl=?" & " where vtime=?"
+                        SQL = "update coinin set machser=?,machid=?,machfl=?" & " where vtime=? and kindno=? and kindcoin=?"
                         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                         RFConnCom.Parameters.AddWithValue("@machser", TextBox1.Text)
                         RFConnCom.Parameters.AddWithValue("@machid", rs("machid"))
                         RFConnCom.Parameters.AddWithValue("@machfl", rs("machfl"))
                         RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value)
+                        RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                        RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                         RFConnCom.ExecuteNonQuery()
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = rs("machid")
@@ -556,6 +570,8 @@ Public Class atmmoney
                     WinGiftConn.Open()           '開啟資料庫連線
                 Catch ex As Exception
                     MsgBox("無法連線到資料庫:" & ex.Message)
+                    rs.Close()
+                    RfConn.Close()
                     Exit Sub
                 End Try
                 SQL = "Select * from MACHINE where machno=?"
