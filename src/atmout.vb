@@ -506,16 +506,21 @@ Public Class atmout
                 rs = RFConnCom.ExecuteReader
                 If rs.Read Then
                     TextBox1.Text = tencum.Text
-                    ' This path matches the stored row by vtime alone.
-                    SQL = "update coinout set machno=?,machine='" & rfpcb_lib.tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=?"
+                    ' This path matches the stored row by vtime, kindno and kindcoin.
+                    SQL = "update coinout set machno=?,machine='" & rfpcb_lib.tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     ' vtime in column 6 is the value used to find the stored row for this grid
                     ' line.
                     RFConnCom.Parameters.AddWithValue("@vtime", Convert.ToString(Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value))
+                    RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                    RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value = TextBox1.Text
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
 
 
                 Else
@@ -606,10 +611,11 @@ Public Class atmout
                         RFConnCom.ExecuteNonQuery()
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
-                        ' Machid and machser belonged to the old machine, so they are blanked here
+                        ' Machid, machser and machfl belonged to the old machine, so they are blanked here
                         ' and in the database. The serial has to be entered again in column 9.
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
+                        Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
 
                     Else
                         MsgBox("無此機台代碼", , "Error")
@@ -632,7 +638,7 @@ Public Class atmout
                     RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
 
                 Case 4
 
@@ -646,7 +652,7 @@ Public Class atmout
                     RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
 
                 Case 9
                     TextBox1.Text = Trim(TextBox1.Text)
@@ -765,6 +771,8 @@ Public Class atmout
                     WinGiftConn.Open()
                 Catch ex As Exception
                     MsgBox("無法連線到資料庫:" & ex.Message)
+                    rs.Close()
+                    RfConn.Close()
 
                     Exit Sub
 
