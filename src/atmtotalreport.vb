@@ -84,7 +84,7 @@ Public Class atmtotalreport
         ' a longer entry keeps only its last two digits.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
         bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(bdd.Text), 2)
-        ' TotalLines counts the fetched records, and the page loop in sPrintDoc_PrintPage uses it
+        ' TotalLines counts the fetched records plus the totals row, and the page loop in sPrintDoc_PrintPage uses it
         ' to decide whether more pages follow.
         TotalLines = 0
         bYYMMDD = byy.Text + "-" + bmm.Text + "-" + bdd.Text
@@ -99,6 +99,7 @@ Public Class atmtotalreport
         Kindno = "2"
 
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
+        Try
         RfConn.Open()
 
         SQL = "select * from coinout where vdate between ? and ? and " + "kindcoin='" + KindCoin + "' and " + " kindno='2' and (coinbox<>'0' or coinqty<>'0')  order by vdate,vtime"
@@ -138,6 +139,10 @@ Public Class atmtotalreport
         End While
         rs.Close()
         RfConn.Close()
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+            RfConn.Close()
+        End Try
         ' The two queries are merged here by date. Sorting has to happen before the totals row is
         ' added so that row stays last; sorting again afterwards would move it.
         Grid1.Sort(Grid1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
@@ -148,6 +153,7 @@ Public Class atmtotalreport
         Else
             Grid1.Rows.Add("合計", invalid, vin, total, vout, total - vout, "", "")
         End If
+        TotalLines = TotalLines + 1
         ' This makes the totals row current, which scrolls it into view.
         If Grid1.Rows.Count > 0 Then Grid1.CurrentCell = Grid1.Rows(Grid1.Rows.Count - 1).Cells(0)
     End Sub
@@ -221,6 +227,8 @@ Public Class atmtotalreport
             e.HasMorePages = False
             Page = 0
         End If
+        vbFont.Dispose()
+        vbBigFont.Dispose()
     End Sub
 
     Private Sub GroupBox2_Enter(sender As System.Object, e As System.EventArgs) Handles GroupBox2.Enter
