@@ -121,6 +121,7 @@ Public Class boothout
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         ' Only rows with an empty overtime are listed. Kindcoin "" selects silver tokens and "*"
         ' selects gold tokens.
@@ -134,7 +135,9 @@ Public Class boothout
             Me.Grid1.Rows.Add(rs.Item("vdate"), rs.Item("machno"), rs.Item("machine"), rs.Item("coinbox"), rs.Item("coinqty"), rs.Item("userid"), rs.Item("vtime"), rs.Item("kindcoin"), rs.Item("kindno"))
         Loop
         rs.Close()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
 
         If tnmenu.Lang_X = "C" Then
             Dim index As Integer
@@ -195,6 +198,7 @@ Public Class boothout
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         SQL = "insert into coinout (vdate,machno,machine,coinbox,coinqty,userid,vtime,kindcoin,kindno) values (?,?,?,?,?,?,?,?,?)"
 
@@ -211,7 +215,9 @@ Public Class boothout
         RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
         RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
         RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
 
         ' Inserted at the top to match the "order by vtime desc" loads, in the nine-column order
         ' vdate, machno, machine, coinbox, coinqty, userid, vtime, kindcoin, kindno. Cells 3, 4
@@ -546,7 +552,7 @@ Public Class boothout
 					RFConnCom.ExecuteNonQuery()
 					RfConn.Close()
 
-					Me.Grid1.Rows(Me.Grid1.CurrentCell.RowIndex).Cells(Me.Grid1.CurrentCell.ColumnIndex).Value = Me.TextBox1.Text
+					Me.Grid1.Rows(Me.Grid1.CurrentCell.RowIndex).Cells(Me.Grid1.CurrentCell.ColumnIndex).Value = Val(Me.TextBox1.Text)
 
 				Case 4
 					RfConn = New OdbcConnection(RFreaderStr)
@@ -561,7 +567,7 @@ Public Class boothout
 					RFConnCom.ExecuteNonQuery()
 					RfConn.Close()
 
-					Me.Grid1.Rows(Me.Grid1.CurrentCell.RowIndex).Cells(Me.Grid1.CurrentCell.ColumnIndex).Value = Me.TextBox1.Text
+					Me.Grid1.Rows(Me.Grid1.CurrentCell.RowIndex).Cells(Me.Grid1.CurrentCell.ColumnIndex).Value = Val(Me.TextBox1.Text)
 
 			End Select
 			Me.TextBox1.Visible = False
