@@ -25,6 +25,7 @@ Public Class building
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         SQL = "drop table if exists machcurr"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.ExecuteNonQuery()
@@ -75,7 +76,7 @@ Public Class building
         RFConnCom.ExecuteNonQuery()
 
         ' These ALTERs run with no error handling. If coinin or coinout is missing, or already has
-        ' bi1range, an OdbcException ends the handler here and the connection is not closed.
+        ' bi1range, an OdbcException ends the handler here; the connection is still closed.
         ' coinin and coinout come from Button3, so that must run first, and this handler only once
         ' after each rebuild of them. money was recreated just above, so its column is always new.
         Dim BY1 As Boolean = True
@@ -131,7 +132,9 @@ Public Class building
             RFConnCom = New OdbcCommand(SQL, RfConn)
             RFConnCom.ExecuteNonQuery()
         End If
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
 
         MsgBox("done")
     End Sub
@@ -143,10 +146,14 @@ Public Class building
 
         ' Every failing statement below is skipped and the next one runs. ALTERs that add a column
         ' the table already has, or that target a table not yet created, therefore do not stop the
-        ' upgrade. If Open fails, nothing runs and "done" still appears.
+        ' upgrade. If Open fails, nothing runs and the error is shown instead of "done".
         On Error Resume Next
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        If RfConn.State <> ConnectionState.Open Then
+            MsgBox(Err.Description)
+            Exit Sub
+        End If
 
         ' machcurr is dropped on every run, so all its rows are lost. The new table already has
         ' unpri and the bd1m columns are added fresh, so the later ALTER adding unpri to machcurr
@@ -380,6 +387,7 @@ Public Class building
         ' pcbcounter, meterlist and machtopic keep their contents.
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         ' checkbill and dailytransfer are not created on this form, so they must already exist; a
         ' missing table raises here with no handling. The tables are MyISAM, so nothing rolls
@@ -415,7 +423,9 @@ Public Class building
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.ExecuteNonQuery()
 
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
         MsgBox("done")
 
     End Sub
@@ -515,10 +525,15 @@ Public Class building
 
 
         ' Each failing statement is skipped and the next one runs, so rerunning only adds the
-        ' columns still missing; "done" appears whether or not any statement succeeded.
+        ' columns still missing; once the connection opens, "done" appears whether or not any
+        ' statement succeeded.
         On Error Resume Next
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        If RfConn.State <> ConnectionState.Open Then
+            MsgBox(Err.Description)
+            Exit Sub
+        End If
 
         ' system as created by Button1 already has brano; the other columns here are added by this
         ' handler alone.
