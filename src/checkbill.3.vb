@@ -21,7 +21,7 @@ Partial Public Class checkbill
             LogDay = Trim(Str(Year(Today))) & "-" & Strings.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
             overtime.Text = LogDay & " " & LogTime
             '資料檢查
-            byy.Text = Trim(Str(byy.Text))
+            byy.Text = Trim(byy.Text)
             bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
             bdd.Text = Strings.Right("00" & Trim(bdd.Text), 2)
             bYYMMDD = byy.Text & "-" & bmm.Text & "-" & bdd.Text
@@ -32,6 +32,7 @@ Partial Public Class checkbill
 
             RfConn = New OdbcConnection(RFreaderStr)
             RfConn.Open()
+            Try
             '===============================================================================
             'RF 系統檔基本設定
             '===============================================================================
@@ -221,12 +222,14 @@ Partial Public Class checkbill
             bcoinin.Text = Int(Total / 1000)
             ccoinin.Text = Total Mod 1000
             rs.Close()
-            RfConn.Close()
+            Finally
+                RfConn.Close()
+            End Try
             btrueout.Text = Val(bboothout.Text) - Val(bboothin.Text)
             ctrueout.Text = Val(cboothout.Text) - Val(cboothin.Text)
             Ftransfer = Val(btrueout.Text) * 1000 + Val(ctrueout.Text)
 
-            btrueout.Text = Int(Ftransfer / 1000)
+            btrueout.Text = Fix(Ftransfer / 1000)
             ctrueout.Text = Ftransfer Mod 1000
 
             btotal.Text = (Val(bcoinin.Text) - Val(btrueout.Text)) + Val(batmin.Text) - Val(batmout.Text) - Val(bmachout.Text) + Val(bnewin.Text) - Val(bnewout.Text) - (Val(bfreeout.Text)) - Val(bloss.Text)
