@@ -24,8 +24,7 @@ Partial Public Class checkbill
         If RfConn.State() = 1 Then Exit Sub
 
         Label16.Text = 0
-        ' Str puts a leading space before a non-negative number, and Trim removes it.
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Keeps the last two digits after padding: "7" becomes "07", and "123" becomes "23".
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
         bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(bdd.Text), 2)
@@ -40,6 +39,7 @@ Partial Public Class checkbill
 
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         ' Removing that day's row for this token kind first makes a re-save replace the transfer
         ' rather than add a second one.
         SQL = "delete from transfercoin where vdate=? and kindcoin=?"
@@ -66,8 +66,10 @@ Partial Public Class checkbill
         AddValues(RFConnCom, bYYMMDD, overtime.Text, KindCoin, CStr(Val(bcoinin.Text)), CStr(Val(ccoinin.Text)), _
             CStr(Val(bboothin.Text)), CStr(Val(cboothin.Text)), CStr(Val(batmin.Text)), CStr(Val(catmin.Text)), CStr(Val(bmachin.Text)), CStr(Val(cmachin.Text)), CStr(Val(bboothout.Text)), CStr(Val(cboothout.Text)), CStr(Val(batmout.Text)), CStr(Val(catmout.Text)), CStr(Val(bmachout.Text)), CStr(Val(cmachout.Text)), CStr(Val(btotal.Text)), CStr(Val(ctotal.Text)), CStr(Val(btrueout.Text)), CStr(Val(ctrueout.Text)), tTransfer(userid.Text), CStr(Val(bnewin.Text)), CStr(Val(cnewin.Text)), CStr(Val(bnewout.Text)), CStr(Val(cnewout.Text)), CStr(Val(bfreeout.Text)), CStr(Val(cfreeout.Text)), CStr(Val(bloss.Text)), CStr(Val(closs.Text)))
         RFConnCom.ExecuteNonQuery()
+        Finally
         ' Closing resets the state checked at the top, so the next click can run.
         RfConn.Close()
+        End Try
         checklist()
     End Sub
 
