@@ -28,6 +28,7 @@ Partial Public Class checkbill
         End If
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         TotalLines = 0
         Page = 0
         Count = 0
@@ -108,8 +109,10 @@ Partial Public Class checkbill
             TotalLines = TotalLines + 1
         End While
         rs.Close()
+        Finally
         ' Closing here lets the check at the top of this handler accept the next query.
         RfConn.Close()
+        End Try
 
 
         sPrintPre.ShowDialog()
