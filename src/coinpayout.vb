@@ -233,7 +233,7 @@ Public Class coinpayout
         Me.tctotal.Text = 0
         Me.btotal.Text = 0
         Me.ctotal.Text = 0
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Pads the month to two digits, so "3" becomes "03" and the keys keep the YYYYMM form.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
         ' Temp is the month as YYYYMM, the tdate key in coinsave. bYYMMDD is YYYY-MM and serves as
@@ -266,6 +266,7 @@ Public Class coinpayout
         Next
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         ' The unit price of 5 stays in effect when the system table returns no row.
         UNPRI = 5
@@ -492,6 +493,9 @@ Public Class coinpayout
 
         RfConn.Close()
         Button3.Enabled = True
+        Finally
+            RfConn.Close()
+        End Try
 
     End Sub
 
