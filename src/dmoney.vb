@@ -406,7 +406,7 @@ Public Class dmoney
                 Call TimeDelay(50)              'Time Delay sec.ms For ESC
                 If ReadCoinA.BytesToRead <= 0 Then Exit For
                 Bt = New Byte(ReadCoinA.BytesToRead - 1) {}
-                num = ReadCoinA.Read(Bt, 0, ReadCoinA.BytesToRead)
+                num = ReadCoinA.Read(Bt, 0, Bt.Length)
                 If num = 0 Then Exit For
                 For Each X In Bt
                     XX = XX & X.ToString & ","
@@ -449,7 +449,7 @@ Public Class dmoney
                 Call TimeDelay(50)              'Time Delay sec.ms For ESC
                 If ReadCoinB.BytesToRead <= 0 Then Exit For
                 Bt = New Byte(ReadCoinB.BytesToRead - 1) {}
-                num = ReadCoinB.Read(Bt, 0, ReadCoinB.BytesToRead)
+                num = ReadCoinB.Read(Bt, 0, Bt.Length)
                 If num = 0 Then Exit For
                 For Each X In Bt
                     XX = XX & X.ToString & ","
@@ -548,7 +548,7 @@ CheckAgain:
         End If
         ' The confirmation defaults to No, so a stray Enter does not reset the counter.
         Result = MsgBox(GetLang(tnmenu.Lang_X, "msgtoday") & TNdatea.Text & vbCrLf & vbCrLf & GetLang(tnmenu.Lang_X, "setzeroyesno"), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "碼錶B   歸0")
-        If Result = vbNo Then machidb.Focus() : Exit Sub
+        If Result = vbNo Then machida.Focus() : Exit Sub
         Try
             ReadCoinA.Open()
         Catch Myerror As Exception
@@ -576,7 +576,7 @@ CheckAgain:
             MsgBox("COM PORT Error", 0, "Error")
             Exit Sub
         End If
-        Result = MsgBox(GetLang(tnmenu.Lang_X, "msgtoday") & TNdatea.Text & vbCrLf & vbCrLf & GetLang(tnmenu.Lang_X, "setzeroyesno"), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "碼錶B   歸0")
+        Result = MsgBox(GetLang(tnmenu.Lang_X, "msgtoday") & TNdateb.Text & vbCrLf & vbCrLf & GetLang(tnmenu.Lang_X, "setzeroyesno"), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "碼錶B   歸0")
         If Result = vbNo Then machidb.Focus() : Exit Sub
         Try
             ReadCoinB.Open()
@@ -686,6 +686,7 @@ CheckAgain:
             Exit Sub
         End If
 
+        Try
         RfConn = New Odbc.OdbcConnection(RFreaderStr)         '開啟資料庫
         RfConn.Open()
         ' Price and period are looked up by the machno and machser search boxes, while the insert
@@ -756,6 +757,11 @@ CheckAgain:
         RFConnCom.Parameters.AddWithValue("bi1range", BBEE)
         RFConnCom.ExecuteNonQuery()
         RfConn.Close()
+        Catch Myerror As Exception
+            RfConn.Close()
+            MsgBox(Myerror.Message, 0, "Error")
+            reada.Enabled = True : coinReaderA = False : Exit Sub
+        End Try
 
         KNoA = KNoA + 1
         ' The grid row repeats the values just stored, in the load query's column order, so cell 5
@@ -936,6 +942,7 @@ CheckAgain:
             Exit Sub
         End If
 
+        Try
         RfConn = New Odbc.OdbcConnection(RFreaderStr)         '開啟資料庫
         RfConn.Open()
         SQL = "Select * from machcurr where machno=? and machser=?"
@@ -995,6 +1002,11 @@ CheckAgain:
         RFConnCom.Parameters.AddWithValue("bi1range", BBEE)
         RFConnCom.ExecuteNonQuery()
         RfConn.Close()
+        Catch Myerror As Exception
+            RfConn.Close()
+            MsgBox(Myerror.Message, 0, "Error")
+            readb.Enabled = True : coinReaderB = False : Exit Sub
+        End Try
 
         KNoB = KNoB + 1
         Grid2.Rows.Insert(0, KNoB, TNdateb.Text, machno2.Text, machine2.Text, machser2.Text, newmeter, SubMeter, LogDay & " " & LogTime, machidb.Text, oldmeter, machfl2.Text)
