@@ -84,6 +84,7 @@ Public Class editlist
 
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         ' Only rows with a non-empty overtime and editok '1' are listed, oldest vdate first.
         SQL = "select * from money where vdate between '" & bYYMMDD & "' and '" & eYYMMDD & "' and overtime<>'' and kindcoin='" & KindCoin & "' and editok='1' order by vdate "
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
@@ -105,8 +106,10 @@ Public Class editlist
             ' The values fill the grid's 17 columns in their designer order.
             Grid2.Rows.Add(Kind, rs("vdate"), rs("machno"), rs("machser"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("editok"), rs("cash"), rs("unpri"), rs("bi1range"), rs("userid"), rs("coinno"), rs("dataser"))
         Loop
-        rs.Close()
+        Finally
+        If rs IsNot Nothing Then rs.Close()
         RfConn.Close()
+        End Try
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
@@ -129,6 +132,7 @@ Public Class editlist
 
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         ' ODBC binds ? placeholders by position, so the parameters below must be added in this
         ' order.
         SQL = "select * from money where vdate between ? and ? and overtime<>'' and kindcoin=? and editok='1' order by vdate "
@@ -150,8 +154,10 @@ Public Class editlist
             If rs("ban") = 1 Then Kind = Kind & "#"
             Grid2.Rows.Add(Kind, rs("vdate"), rs("machno"), rs("machser"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("editok"), rs("cash"), rs("unpri"), rs("bi1range"), rs("userid"), rs("coinno"), rs("dataser"))
         Loop
-        rs.Close()
+        Finally
+        If rs IsNot Nothing Then rs.Close()
         RfConn.Close()
+        End Try
     End Sub
 
 End Class
