@@ -180,6 +180,7 @@ Public Class machcash
         End If
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         SQL = "Select * from machcurr where machno=? and machser=?"
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("?", machno.Text)
@@ -245,7 +246,9 @@ Public Class machcash
         RFConnCom.Parameters.AddWithValue("?", CStr(Unpri))
         RFConnCom.Parameters.AddWithValue("?", BBEE)
         RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
         KNo = KNo + 1
         Grid1.Rows.Insert(0, KNo, TNdate.Text, machno.Text, machine.Text, machser.Text, endmeter.Text, MeterN, LogDay & " " & LogTime, machid.Text, Meterfunc, machfl.Text)
         endmeter.Text = ""
@@ -295,7 +298,7 @@ Public Class machcash
                     Exit Sub
                 End If
                 TNdate.Text = tencum.Text
-                ' Changing the date through the keypad re-dates all open rows through eddate.
+                ' Changing the date through the keypad re-dates all open cash rows through eddate.
                 Call eddate()
             Else
                 MsgBox("日期有誤", MsgBoxStyle.OkOnly, "Error")
@@ -482,6 +485,8 @@ Public Class machcash
                     WinGiftConn = New Odbc.OdbcConnection(WinGiftStr)
                     WinGiftConn.Open()
                 Catch myerror As Exception
+                    rs.Close()
+                    RfConn.Close()
                     MsgBox("無法連線到資料庫:" & myerror.Message)
                     Exit Sub
                 End Try
@@ -630,22 +635,20 @@ Public Class machcash
     Private Sub eddate()
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
-        ' This rewrites vdate on every row with overtime='', not just the last saved one and not
-        ' only cash rows.
-        SQL = "update money set vdate=? where overtime=''"
+        ' This rewrites vdate on every cash row with overtime='', not just the last saved one.
+        SQL = "update money set vdate=? where overtime='' and cash='1'"
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("?", TNdate.Text)
         RFConnCom.ExecuteNonQuery()
-        SQL = "select * from money where overtime='' order by dataser "
+        SQL = "select * from money where overtime='' and cash='1' order by dataser "
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         rs = RFConnCom.ExecuteReader
         Grid1.Rows.Clear()
         KNo = 0
         Do While rs.Read
             KNo = KNo + 1
-            ' This reload fills only columns 0–7 and puts begmeter in column 4, where Load puts
-            ' machser. Cells 8–10 stay empty until the form is reloaded.
-            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"))
+            ' This reload fills columns 0–10 in the same order as Load.
+            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("machser"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("begmeter"), rs("machfl"))
         Loop
         rs.Close()
         RfConn.Close()
