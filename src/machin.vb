@@ -104,24 +104,30 @@ Public Class machin
         LogTime = Microsoft.VisualBasic.Right("00" + Microsoft.VisualBasic.Trim(Str(DateAndTime.Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Microsoft.VisualBasic.Trim(Str(DateAndTime.Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Microsoft.VisualBasic.Trim(Str(DateAndTime.Second(TimeOfDay))), 2)
         LogDay = Microsoft.VisualBasic.Trim(Str(DateAndTime.Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Microsoft.VisualBasic.Trim(Str(DateAndTime.Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Microsoft.VisualBasic.Trim(Str(DateAndTime.Day(Today))), 2)
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
-        RfConn.Open()
-        SQL = "insert into coinin (vdate,machno,machine,coinbox,coinqty,userid,vtime,kindcoin,kindno) values (?,?,?,?,?,?,?,?,?)"
-        RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
-        RFConnCom.Parameters.AddWithValue("@vdate", vdate.Text)
-        RFConnCom.Parameters.AddWithValue("@machno", machno.Text)
-        RFConnCom.Parameters.AddWithValue("@machine", tTransfer(machine.Text))
-        ' Val keeps only the leading number, e.g. "12ab" is stored as "12".
-        RFConnCom.Parameters.AddWithValue("@coinbox", CStr(Val(coinbox.Text)))
-        RFConnCom.Parameters.AddWithValue("@coinqty", CStr(Val(coinqty.Text)))
-        RFConnCom.Parameters.AddWithValue("@userid", tTransfer(Me.userid.Text))
-        ' vtime always uses the current date and time, even when vdate was changed on the keypad.
-        ' Later corrections find the row by this exact string, so the grid row inserted below must
-        ' carry the same value.
-        RFConnCom.Parameters.AddWithValue("@vtime", LogDay & " " & LogTime)
-        RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
-        RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
-        RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
+        Try
+            RfConn.Open()
+            SQL = "insert into coinin (vdate,machno,machine,coinbox,coinqty,userid,vtime,kindcoin,kindno) values (?,?,?,?,?,?,?,?,?)"
+            RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
+            RFConnCom.Parameters.AddWithValue("@vdate", vdate.Text)
+            RFConnCom.Parameters.AddWithValue("@machno", machno.Text)
+            RFConnCom.Parameters.AddWithValue("@machine", tTransfer(machine.Text))
+            ' Val keeps only the leading number, e.g. "12ab" is stored as "12".
+            RFConnCom.Parameters.AddWithValue("@coinbox", CStr(Val(coinbox.Text)))
+            RFConnCom.Parameters.AddWithValue("@coinqty", CStr(Val(coinqty.Text)))
+            RFConnCom.Parameters.AddWithValue("@userid", tTransfer(Me.userid.Text))
+            ' vtime always uses the current date and time, even when vdate was changed on the keypad.
+            ' Later corrections find the row by this exact string, so the grid row inserted below must
+            ' carry the same value.
+            RFConnCom.Parameters.AddWithValue("@vtime", LogDay & " " & LogTime)
+            RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
+            RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+            RFConnCom.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error")
+            Exit Sub
+        Finally
+            RfConn.Close()
+        End Try
         ' Inserting at the top keeps the newest-first order used when the grid is loaded.
         Grid1.Rows.Insert(0, vdate.Text, machno.Text, machine.Text, Val(coinbox.Text), Val(coinqty.Text), Me.userid.Text, LogDay + " " + LogTime, Kindcoin, Kindno)
 
@@ -372,17 +378,19 @@ Public Class machin
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
                     TextBox1.Text = tencum.Text
-                    SQL = "update coinin set machno=?,machine=? where vtime=?"
+                    SQL = "update coinin set machno=?,machine=? where vtime=? and kindno=? and machno=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     RFConnCom.Parameters.AddWithValue("@machine", tTransfer(rs("machine")))
-                    ' Rows are matched only by vtime, the grid's column 6, which holds the date
-                    ' and time to the second. Every stored entry with that same vtime gets the new
-                    ' machine code and name.
+                    ' Rows are matched by vtime, the grid's column 6, which holds the date
+                    ' and time to the second, together with the row's token kind (column 8) and
+                    ' its current machine code (column 1).
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
+                    RFConnCom.Parameters.AddWithValue("@kindno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value & "")
+                    RFConnCom.Parameters.AddWithValue("@oldmachno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value = TextBox1.Text
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
                 Else
                     TextBox1.Text = ""
@@ -431,14 +439,15 @@ Public Class machin
                     If rs.Read Then
                         RfConn = New Odbc.OdbcConnection(RFreaderStr)
                         RfConn.Open()
-                        SQL = "update coinin set machno=?,machine=? where vtime=?"
+                        SQL = "update coinin set machno=?,machine=? where vtime=? and kindno=?"
                         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                         RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                         RFConnCom.Parameters.AddWithValue("@machine", tTransfer(rs("machine")))
-                        ' Same key as the keypad path: the update hits every coinin row whose
-                        ' vtime equals column 6 of the selected row. The grid cell is rewritten
+                        ' The update hits the coinin row whose vtime and kindno equal columns 6
+                        ' and 8 of the selected row. The grid cell is rewritten
                         ' only after ExecuteNonQuery returns.
                         RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
+                        RFConnCom.Parameters.AddWithValue("@kindno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value & "")
                         RFConnCom.ExecuteNonQuery()
                         RfConn.Close()
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
@@ -451,23 +460,25 @@ Public Class machin
                 Case 3
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
-                    SQL = "update coinin set coinbox=? where vtime=?"
+                    SQL = "update coinin set coinbox=? where vtime=? and kindno=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@coinbox", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
+                    RFConnCom.Parameters.AddWithValue("@kindno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
-                    SQL = "update coinin set coinqty=? where vtime=?"
+                    SQL = "update coinin set coinqty=? where vtime=? and kindno=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@coinqty", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
+                    RFConnCom.Parameters.AddWithValue("@kindno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(8).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             TextBox1.Visible = False
             Grid1.Enabled = True
@@ -517,22 +528,29 @@ Public Class machin
             WinGiftConn = New ODBC.OdbcConnection(WinGiftStr)
             WinGiftConn.Open()
 
-            machine.Text = ""
-            SQL = "Select * from MACHINE where machno=?"
-            WinGiftConnCom = New ODBC.OdbcCommand(SQL, WinGiftConn)
-            WinGiftConnCom.Parameters.AddWithValue("@machno", machno.Text)
-            rs = WinGiftConnCom.ExecuteReader
-            If rs.Read Then
-                machine.Text = rs("machine")
-            Else
-                MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
-            End If
-            rs.Close()
-            WinGiftConn.Close()
+            Try
+                machine.Text = ""
+                SQL = "Select * from MACHINE where machno=?"
+                WinGiftConnCom = New ODBC.OdbcCommand(SQL, WinGiftConn)
+                WinGiftConnCom.Parameters.AddWithValue("@machno", machno.Text)
+                rs = WinGiftConnCom.ExecuteReader
+                If rs.Read Then
+                    machine.Text = rs("machine")
+                Else
+                    MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
+                End If
+                rs.Close()
+            Finally
+                WinGiftConn.Close()
+            End Try
         End If
         If Asc(e.KeyChar) >= 97 And Asc(e.KeyChar) <= 122 Then
             e.KeyChar = Chr(Asc(e.KeyChar) - 32)
         End If
+    End Sub
+
+    Private Sub machno_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles machno.TextChanged
+        machine.Text = ""
     End Sub
 
     Private Sub Grid1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid1.CellContentClick
