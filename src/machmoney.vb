@@ -93,6 +93,7 @@ Public Class machmoney
         If SQL2Conn.State = Data.ConnectionState.Open Then
             Exit Sub
         End If
+        On Error GoTo errmsg
         brano.Text = UCase(brano.Text)
         Label1.Text = 0
         Label4.Text = 0
@@ -130,6 +131,11 @@ Public Class machmoney
         SQLConn.Close()
         SQL2Conn.Close()
         MsgBox("完成下載", MsgBoxStyle.OkOnly, "結束")
+        Exit Sub
+errmsg:
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
+        SQLConn.Close()
+        SQL2Conn.Close()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -146,6 +152,7 @@ Public Class machmoney
             Exit Sub
         End If
 
+        On Error GoTo errmsg
         brano.Text = UCase(brano.Text)
         Label1.Text = 0
         grid1.Rows.Clear()
@@ -182,6 +189,11 @@ Public Class machmoney
         SQLConn.Close()
         SQL2Conn.Close()
         MsgBox("完成下載", MsgBoxStyle.OkOnly, "結束")
+        Exit Sub
+errmsg:
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
+        SQLConn.Close()
+        SQL2Conn.Close()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -349,6 +361,12 @@ errmsg:
         If WinGiftConn.State = Data.ConnectionState.Open Then
             Exit Sub
         End If
+        If SQLConn.State = Data.ConnectionState.Open Then
+            Exit Sub
+        End If
+        If SQL2Conn.State = Data.ConnectionState.Open Then
+            Exit Sub
+        End If
         On Error GoTo errmsg
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
@@ -421,6 +439,8 @@ errmsg:
 
 errmsg:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
+        WinGiftConn.Close()
+        RfConn.Close()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -453,6 +473,7 @@ errmsg:
         Exit Sub
 errmsg:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
+        SQL2Conn.Close()
     End Sub
 
     Private Sub exportdata_Click(sender As Object, e As EventArgs) Handles exportdata.Click
@@ -583,6 +604,7 @@ ErrMsg:
         Dim LogDate As Date
         ' These locals hide the class fields of the same name for the rest of this handler.
         Dim Iden, Kind, KindCoin As String
+        On Error GoTo errmsg
         brano.Text = UCase(brano.Text)
         Label1.Text = 0
         grid1.Rows.Clear()
@@ -638,9 +660,9 @@ ErrMsg:
 
             If rs1.Read = True Then
 
-                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), rs1("bb1name"), rs("bb1id"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty"), LogDay & " " & LogDay)
+                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), rs1("bb1name"), rs("bb1id"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty"), LogDay & " " & LogTime)
             Else
-                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), "", rs("bb1id"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty"), LogDay & " " & LogDay)
+                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), "", rs("bb1id"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty"), LogDay & " " & LogTime)
             End If
             Label1.Text = Val(Label1.Text) + rs("sg1qty")
 
@@ -649,7 +671,7 @@ ErrMsg:
             RFConnCom = New OdbcCommand(SQL, RfConn)
             ' Fixed values for every sg1s row: coinbox "0", user "admin", kindno "3" and unit
             ' price "5". bb1name comes from the lookup reader.
-            AddArgs(RFConnCom, LogDay, Convert.ToString(rs("bb1no")), Convert.ToString(rs1("bb1name")), "0", Convert.ToString(rs("sg1qty")), "admin", LogDay & " " & LogTime, "", "3", Convert.ToString(rs("bb1id")), Convert.ToString(rs("bb1id2")), Convert.ToString(rs("fe1no")), "5")
+            AddArgs(RFConnCom, LogDay, Convert.ToString(rs("bb1no")), Convert.ToString(If(rs1.HasRows, rs1("bb1name"), "")), "0", Convert.ToString(rs("sg1qty")), "admin", LogDay & " " & LogTime, "", "3", Convert.ToString(rs("bb1id")), Convert.ToString(rs("bb1id2")), Convert.ToString(rs("fe1no")), "5")
             RFConnCom.ExecuteNonQuery()
             rs1.Close()
         Loop
@@ -707,7 +729,7 @@ ErrMsg:
             End If
             SQL = "insert into money (vdate,vtime,machno,machine,begmeter,endmeter,coinqty,userid,machid,machser,machfl,unpri,bi1range,cash,ban,overtime) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,? )"
             RFConnCom = New OdbcCommand(SQL, RfConn)
-            AddArgs(RFConnCom, LogDay, LogDay & " " & LogTime, Convert.ToString(rs("bb1no")), Convert.ToString(rs1("bb1name")), Convert.ToString(rs("bh1count")), Convert.ToString(rs("bh1count")), Convert.ToString(rs("bh1num")), "admin", Convert.ToString(rs("bb1id")), Convert.ToString(rs("bb1id2")), Convert.ToString(rs("fe1no")), Convert.ToString(rs("be1price")), Convert.ToString(rs("bi1range")), cash, "0", Convert.ToString(rs("bh1lst")))
+            AddArgs(RFConnCom, LogDay, LogDay & " " & LogTime, Convert.ToString(rs("bb1no")), Convert.ToString(If(rs1.HasRows, rs1("bb1name"), "")), Convert.ToString(rs("bh1count")), Convert.ToString(rs("bh1count")), Convert.ToString(rs("bh1num")), "admin", Convert.ToString(rs("bb1id")), Convert.ToString(rs("bb1id2")), Convert.ToString(rs("fe1no")), Convert.ToString(rs("be1price")), Convert.ToString(rs("bi1range")), cash, "0", Convert.ToString(rs("bh1lst")))
             RFConnCom.ExecuteNonQuery()
             rs1.Close()
         Loop
@@ -741,10 +763,10 @@ ErrMsg:
 
                 ' Iden starts as the machine name from bb1. The code labels below apply only when
                 ' no bb1 row was found.
-                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), rs1("bb1name"), rs("sg1qty2"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty2"), LogDay & " " & LogDay)
+                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), rs1("bb1name"), rs("sg1qty2"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty2"), LogDay & " " & LogTime)
                 Iden = rs1("bb1name")
             Else
-                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), "", rs("sg1qty2"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty2"), LogDay & " " & LogDay)
+                grid1.Rows.Add(rs("pl1no") & rs("be1fno"), rs("bb1no"), rs("bb1id2"), "", rs("sg1qty2"), rs("fe1no"), "", "", rs("be1fno"), rs("sg1qty2"), LogDay & " " & LogTime)
                 Iden = ""
             End If
 
@@ -963,6 +985,12 @@ ErrMsg:
         SQL2Conn.Close()
         RfConn.Close()
         MsgBox("完成下載", MsgBoxStyle.OkOnly, "結束")
+        Exit Sub
+errmsg:
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
+        SQLConn.Close()
+        SQL2Conn.Close()
+        RfConn.Close()
     End Sub
 
     ''' <summary>
