@@ -83,6 +83,10 @@ Public Class machnobar
             Lines = 16
             RowList = 0
         End If
+        FontSetA.Dispose()
+        FontSetB.Dispose()
+        FontSetC.Dispose()
+        FontSetBar.Dispose()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Every print path resets these counters and sets 16 labels per page, which replaces the
@@ -115,6 +119,7 @@ Public Class machnobar
         '2.機台名稱
         '3.機台序號
         SQL = "select * from machcurr where machno  like ? order by machno,machser"
+        Try
         FunConnCom = New OdbcCommand(SQL, FunConn)
         ' ODBC binds parameters by position, so only the order of the ? matters. The appended %
         ' turns the typed text into a prefix match.
@@ -137,8 +142,10 @@ Public Class machnobar
             PTdata(TotalLines, 2) = rs("machser")
             TotalLines = TotalLines + 1
         End While
-        rs.Close()
-        FunConn.Close()
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            FunConn.Close()
+        End Try
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -185,6 +192,10 @@ Public Class machnobar
             End If
         Next I
         Page = Page + 1
+        FontSetA.Dispose()
+        FontSetB.Dispose()
+        FontSetC.Dispose()
+        FontSetBar.Dispose()
     End Sub
 
 
