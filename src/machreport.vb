@@ -311,6 +311,7 @@ Public Class machreport
                     ' rs stays open through the update so its machine fields can be copied both
                     ' into the table and into the grid.
                     If rs.Read() Then
+                        Dim ReadConn As Odbc.OdbcConnection = RfConn
                         RfConn = New Odbc.OdbcConnection(RFreaderStr)
                         RfConn.Open()
                         SQL = "update coinout set machno=?,machine=?,machser=?,machid=?,machfl=?,editok='1',userid=?  where  kindcoin=? and  kindno=? and vtime=?"
@@ -328,6 +329,7 @@ Public Class machreport
                         RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                         RFConnCom.ExecuteNonQuery()
                         RfConn.Close()
+                        RfConn = ReadConn
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machser")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = rs("machine")
@@ -381,6 +383,7 @@ Public Class machreport
                     RFConnCom.Parameters.AddWithValue("@machno", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value & "")
                     rs = RFConnCom.ExecuteReader
                     If rs.Read() Then
+                        Dim ReadConn As Odbc.OdbcConnection = RfConn
                         RfConn = New Odbc.OdbcConnection(RFreaderStr)
                         RfConn.Open()
                         SQL = "update coinout set machser=?,machid=?,machfl=?,editok='1',userid=?  where  kindcoin=? and  kindno=? and vtime=?"
@@ -394,6 +397,7 @@ Public Class machreport
                         RFConnCom.Parameters.AddWithValue("@vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                         RFConnCom.ExecuteNonQuery()
                         RfConn.Close()
+                        RfConn = ReadConn
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = rs("machine")
                         Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = 1
@@ -537,6 +541,8 @@ Public Class machreport
                 Page = 0
             End If
         End With
+        vbPrint.Dispose()
+        vbHead.Dispose()
     End Sub
 
     Private Sub Grid2_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid2.CellContentClick
