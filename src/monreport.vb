@@ -87,6 +87,7 @@ Public Class monreport
         RfConn = New OdbcConnection(RFreaderStr)
 #End If
         RfConn.Open()
+        Try
 
 #If Debug <> 1 Then
         ' At load only rows with a non-empty overtime are counted; Button1's queries have no such
@@ -117,7 +118,9 @@ Public Class monreport
             Grid1.Rows.Add(rs("machno"), rs("machine"), 0, rs("qtytotal") + (rs("boxtotal") * 1000), Kind)
         End While
         rs.Close()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
 
         Panel1.Enabled = True
     End Sub
@@ -141,8 +144,9 @@ Public Class monreport
         End If
         total.Text = 0
         ' Disabled while querying so the coin kind cannot change mid-report; enabled again only
-        ' after the run completes without error.
+        ' when the run ends.
         Panel1.Enabled = False
+        Try
 
         ' Str puts a leading space before positive numbers, and Trim removes it. A non-numeric
         ' year raises an error here.
@@ -248,7 +252,8 @@ Public Class monreport
                     "from coinin " & _
                     "where vdate between ? and ?  and kindcoin=? and machno<>'' and kindno='3'  and machno=? and (machser=? or machser=?) and (coinqty>='0' and coinbox>='0')" & _
                     " group by kindcoin,machno,machser"
-                    Params = New Object() {bYYMMDD, eYYMMDD, KindCoin, machno.Text, machser.Text, Microsoft.VisualBasic.Right("0" & machser.Text, 3)}
+                    Dim rowkey As String = Grid1.Rows(kt).Cells(0).Value & ""
+                    Params = New Object() {bYYMMDD, eYYMMDD, KindCoin, machno.Text, Mid(rowkey, InStr(rowkey, "-") + 1), Mid(rowkey, InStr(rowkey, "-") + 1)}
 #End If
                 End If
             End If
@@ -265,7 +270,10 @@ Public Class monreport
         ' Grid2 detail belongs to the previous result set, so it is cleared.
         Grid2.Rows.Clear()
 
-        Panel1.Enabled = True
+        Finally
+            RfConn.Close()
+            Panel1.Enabled = True
+        End Try
 
     End Sub
 
