@@ -145,8 +145,11 @@ Public Class newout
         RFConnCom.Parameters.AddWithValue("machno", machno.Text)
         RFConnCom.Parameters.AddWithValue("machine", machine.Text)
         RFConnCom.Parameters.AddWithValue("userid", userid.Text)
-        RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
+        Try
+            RFConnCom.ExecuteNonQuery()
+        Finally
+            RfConn.Close()
+        End Try
         ' Inserting at row 0 keeps the grid in the same vtime-descending order as the query, so no
         ' reload is needed.
         Grid1.Rows.Insert(0, vdate.Text, machno.Text, machine.Text, Val(coinbox.Text), Val(coinqty.Text), userid.Text, LogDay & " " & LogTime, Kindcoin, Kindno)
@@ -378,8 +381,8 @@ Public Class newout
                 Case 3
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
-                    ' The stored value is Val of the text, while the grid cell below shows the
-                    ' text as typed.
+                    ' The stored value is Val of the text, and the grid cell below shows the
+                    ' same value.
                     SQL = "update coinout set coinbox='" & Val(TextBox1.Text) & "' where vtime=? and kindno='" & Kindno & "' and kindcoin='" & Kindcoin & "'"
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     ' Column 6 holds vtime, which with kindno and kindcoin is the key for the row.
@@ -388,7 +391,7 @@ Public Class newout
                     RFConnCom.Parameters.AddWithValue("vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -397,7 +400,7 @@ Public Class newout
                     RFConnCom.Parameters.AddWithValue("vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             ' Grid1 stays disabled while TextBox1 is open and is re-enabled only here or by
             ' Button4.
