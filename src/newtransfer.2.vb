@@ -70,6 +70,7 @@ Partial Public Class newtransfer
         ' The connection uses the RFreaderStr value read from tnmenu just above.
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         LUseTime = "06033101" ' The Starting Date of Updating RF_Reader
         SQL = "select * from system"
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
@@ -86,8 +87,10 @@ Partial Public Class newtransfer
         End If
         ' The reader is closed before its connection, and the connection is not held open after
         ' loading.
-        rs.Close()
-        RfConn.Close()
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            RfConn.Close()
+        End Try
 
         If Trim(Branch_ID) = "" Then
             MsgBox("店碼未設", MsgBoxStyle.OkOnly, "Error")
