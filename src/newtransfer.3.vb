@@ -35,7 +35,7 @@ Partial Public Class newtransfer
         LogTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" & Trim(Str(Second(TimeOfDay))), 2)
         LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         overtime.Text = LogDay & " " & LogTime
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
         bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(bdd.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & bdd.Text
@@ -46,6 +46,7 @@ Partial Public Class newtransfer
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         btotal.Text = 0
         ctotal.Text = 0
@@ -267,12 +268,13 @@ Partial Public Class newtransfer
         ccoinin.Text = temp Mod 1000
         rs.Close()
 
-
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
         btrueout.Text = Val(bboothout.Text) - Val(bboothin.Text)
         ctrueout.Text = Val(cboothout.Text) - Val(cboothin.Text)
         bctot = Val(btrueout.Text) * 1000 + Val(ctrueout.Text)
-        btrueout.Text = Int(bctot / 1000)
+        btrueout.Text = Fix(bctot / 1000)
         ctrueout.Text = bctot Mod 1000
         btotal.Text = Val(bcoinin.Text) - Val(btrueout.Text) + Val(batmin.Text) - Val(batmout.Text) - Val(bmachout.Text) + Val(bnewin.Text) - Val(bnewout.Text) - Val(bfreeout.Text) - Val(bloss.Text)
         ctotal.Text = Val(ccoinin.Text) - Val(ctrueout.Text) + Val(catmin.Text) - Val(catmout.Text) - Val(cmachout.Text) + Val(cnewin.Text) - Val(cnewout.Text) - Val(cfreeout.Text) - Val(closs.Text)
