@@ -83,6 +83,7 @@ Partial Public Class newtransfer
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         Label43.Text = bYYMMDD
         Label56.Text = Kind
         SQL = "select * from coinsave where tdate=? and kindcoin=?"
@@ -101,6 +102,7 @@ Partial Public Class newtransfer
         ' Boxes and loose tokens are kept as one number at 1000 per box, so 3 boxes and 250 loose
         ' tokens give 3250.
         swsumtokin = Val(bsavetotal.Text) * 1000 + Val(csavetotal.Text)
+        Tday.Text = swsumtokin
         SQL = "select * from transfercoin where vdate like ? and kindcoin=? order by vdate"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("vdate", byy.Text & "-" & bmm.Text & "%")
@@ -109,8 +111,8 @@ Partial Public Class newtransfer
         'During This Month
         While rs.Read
             ' Rows are ordered by vdate, so only days before the selected one add to the stock.
-            ' The loop stops at the selected day.
-            If rs("vdate") = bYYMMDD Then
+            ' The loop stops at the selected day or any later day.
+            If rs("vdate") >= bYYMMDD Then
                 ' When the selected day is the first row, no earlier change has set Tday. It then
                 ' shows the carried stock.
                 If Val(Tday.Text) = 0 Then
@@ -161,7 +163,7 @@ Partial Public Class newtransfer
             swsumtokin = swsumtokin + tcol13 * 1000 + tcol14
             ' Splits the running stock back into boxes and loose tokens, so 12345 gives 12 and
             ' 345.
-            tcol13 = Int(swsumtokin / 1000)
+            tcol13 = Fix(swsumtokin / 1000)
             tcol14 = swsumtokin Mod 1000
             nday.Text = tcol13 * 1000 + tcol14
 
@@ -213,7 +215,10 @@ Partial Public Class newtransfer
             swsumday = ((rs("ccoinin") + rs("cboothin") - rs("cboothout") + rs("catmin") - rs("catmout") - rs("cmachout") + rs("cnewin") - rs("cnewout") - rs("cfreeout") - rs("closs")))
         End While
         rs.Close()
-        RfConn.Close()
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+            RfConn.Close()
+        End Try
         ' Moves the current cell to the last row, which brings the latest listed shift into view.
         If Paycoin.Rows.Count > 1 Then
             Paycoin.CurrentCell = Paycoin.Rows(Paycoin.Rows.Count - 1).Cells(1)
