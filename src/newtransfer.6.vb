@@ -161,6 +161,7 @@ Partial Public Class newtransfer
             PB.DrawString(GetLanguage.GetLang(tnmenu.Lang_X, "user"), PF, Brushes.Black, 410 + mm1, 20 * RowList)
             PB.DrawString(GetLanguage.GetLang(tnmenu.Lang_X, "msgmaker"), PF, Brushes.Black, 610 + mm1, 20 * RowList)
         End If
+        PF2.Dispose()
         ' The report always fits on one page; nothing here continues onto a second page.
         e.HasMorePages = False
     End Sub
