@@ -30,7 +30,7 @@ Partial Public Class newtransfer
 
 
         Button6.Visible = True
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Pads to two digits ("3" becomes "03") so the date matches the stored yyyy-mm-dd text.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
         bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(bdd.Text), 2)
@@ -124,11 +124,12 @@ Partial Public Class newtransfer
         RFConnCom.Parameters.AddWithValue("@kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader
 
+        Tday.Text = Tcoin
         While rs.Read
 
-            ' The loop stops at the first row of the chosen day, so only earlier days of the month
-            ' are added to the opening stock.
-            If rs!vdate = bYYMMDD Then
+            ' The loop stops at the first row of the chosen day or any later day, so only earlier
+            ' days of the month are added to the opening stock.
+            If rs!vdate >= bYYMMDD Then
                 ' When the chosen day comes before any earlier transfer, the day's opening is just
                 ' the saved stock.
                 If Val(Tday.Text) = 0 Then
@@ -196,7 +197,7 @@ Partial Public Class newtransfer
             Tcoin = Tcoin + (tcol13 * 1000) + tcol14
 
             ' Splits the running total back into boxes and loose count; 5250 gives 5 and 250.
-            tcol13 = Int(Tcoin / 1000)
+            tcol13 = Fix(Tcoin / 1000)
             tcol14 = Tcoin Mod 1000
 
             nday.Text = tcol13 * 1000 + tcol14
