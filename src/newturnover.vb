@@ -159,6 +159,8 @@ Public Class newturnover
         ' DoEvents in the loop lets other clicks run. An open SQLConn means a load is already in
         ' progress, so a second call returns at once.
         If SQLConn.State = ConnectionState.Open Then Exit Sub
+        Button2.Enabled = False
+        Button3.Enabled = False
         Label1.Text = 0
         Grid2.Rows.Clear()
         SQLConn = New Data.Odbc.OdbcConnection(INtranetStr)
@@ -237,11 +239,17 @@ Public Class newturnover
         ' Preview and upload are enabled only after a load finishes without error.
         Button1.Enabled = True
         Button4.Enabled = True
+        Button2.Enabled = True
+        Button3.Enabled = True
         Grid2.Columns(1).Frozen = True
         Grid2.Columns(3).Frozen = True
         Exit Sub
 Err_Renamed:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
+        SQL2Conn.Close()
+        SQLConn.Close()
+        Button2.Enabled = True
+        Button3.Enabled = True
     End Sub
     Private Sub Hodaylist_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs)
         LogDay = Trim(Str(Year(e.End))) & "-" & Strings.Right("00" & Trim(Str(Month(e.End))), 2) & "-" & Strings.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(e.End))), 2)
@@ -312,8 +320,6 @@ Err_Renamed:
             MsgBox("日期有誤", , "結束")
             Exit Sub
         End If
-        Button4.Enabled = False
-        Grid1.Enabled = False
 
         Label1.Text = 0
         ' An open connection means another load or upload is still running.
@@ -321,6 +327,8 @@ Err_Renamed:
         If RfConn.State = ConnectionState.Open Then Exit Sub
 
         If Grid2.Rows.Count = 0 Then Exit Sub
+        Button4.Enabled = False
+        Grid1.Enabled = False
         ' DefaultButton2 makes No the default, so pressing Enter does not upload.
         Result = MsgBox("是否要上傳?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "上傳")
         If Result = MsgBoxResult.No Then
@@ -428,6 +436,10 @@ Err_Renamed:
         Exit Sub
 Err_Renamed:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
+        SQLConn.Close()
+        RfConn.Close()
+        Button4.Enabled = True
+        Grid1.Enabled = True
     End Sub
 
     Private Sub GroupBox1_Enter(sender As System.Object, e As System.EventArgs) Handles GroupBox1.Enter
@@ -447,13 +459,13 @@ Err_Renamed:
             MsgBox("日期有誤", , "結束")
             Exit Sub
         End If
-        Button4.Enabled = False
-        Grid1.Enabled = False
         Label1.Text = 0
         If SQLConn.State = ConnectionState.Open Then Exit Sub
         If RfConn.State = ConnectionState.Open Then Exit Sub
 
         If Grid2.Rows.Count = 0 Then Exit Sub
+        Button4.Enabled = False
+        Grid1.Enabled = False
         On Error GoTo Err_Renamed
         Dim begYYMMDD As String
         Dim endYYMMDD As String
@@ -474,11 +486,11 @@ Err_Renamed:
             RFConnCom.Parameters.AddWithValue("?", begdate.Text)
             RFConnCom.Parameters.AddWithValue("?", enddate.Text)
             RFConnCom.Parameters.AddWithValue("?", "" & Grid2.Rows(i).Cells(4).Value)
+            Grid2.Rows(i).Cells(13).Value = 0
             rs = RFConnCom.ExecuteReader()
             Do While rs.Read()
                 System.Windows.Forms.Application.DoEvents()
-                ' Only machines that have coin rows are updated. Other rows keep their earlier
-                ' value.
+                ' Only machines that have coin rows are updated. Other rows show 0.
                 Grid2.Rows(i).Cells(13).Value = rs("qtytotal") + rs("boxtotal") * 1000
                 Label1.Text = Val(Label1.Text) + (rs("qtytotal") + rs("boxtotal") * 1000)
             Loop
@@ -492,6 +504,9 @@ Err_Renamed:
         Exit Sub
 Err_Renamed:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
+        RfConn.Close()
+        Button4.Enabled = True
+        Grid1.Enabled = True
     End Sub
 
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
