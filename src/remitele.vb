@@ -179,6 +179,7 @@ Public Class remitele
         Dim sum As Int64 = 0
         KNo = 0
         Grid1.Rows.Clear()
+        Try
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
         pConn = New Odbc.OdbcConnection(Pcoinstr)
@@ -215,6 +216,7 @@ Public Class remitele
         TextBox2.Text = CStr(UN_Price)
 
         LogDay = Trim(Str(DatePart(DateInterval.Year, Today))) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Month, Today))), 2) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Day, Today))), 2)
+        Dim ImportDay As String = LogDay
         SQL = "select vdate,machno,machine,machser,sum(qty+lastbonus) total from elecoins where vdate<>? and machno<>'' and mark='' and (vdate>=? and vdate<=?) group by machno,machser"
         pConnCom = New Odbc.OdbcCommand(SQL, pConn)
         pConnCom.Parameters.AddWithValue("@logday", LogDay)
@@ -316,7 +318,7 @@ Public Class remitele
         ' by the next import.
         SQL = "update elecoins set mark='*' where vdate<>? and machno<>'' and mark='' and (vdate>=? and vdate<=?)"
         pConnCom = New Odbc.OdbcCommand(SQL, pConn)
-        pConnCom.Parameters.AddWithValue("@logday", LogDay)
+        pConnCom.Parameters.AddWithValue("@logday", ImportDay)
         pConnCom.Parameters.AddWithValue("@bvdate", bYYMMDD & "-" & bDD.Text)
         pConnCom.Parameters.AddWithValue("@evdate", bYYMMDD & "-" & eDD.Text)
         pConnCom.ExecuteNonQuery()
@@ -324,6 +326,12 @@ Public Class remitele
         pConn.Close()
         MsgBox("匯入完成", MsgBoxStyle.OkOnly, "結束")
         Button1.Enabled = True
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+            If rs1 IsNot Nothing AndAlso Not rs1.IsClosed Then rs1.Close()
+            RfConn.Close()
+            pConn.Close()
+        End Try
     End Sub
 
     Private Sub byy_KeyPress(sender As Object, e As KeyPressEventArgs) Handles byy.KeyPress
@@ -402,21 +410,26 @@ Public Class remitele
         LogDay = Trim(Str(DatePart(DateInterval.Year, Today))) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Month, Today))), 2) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Day, Today))), 2)
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         ' Every open electronic-coin row is closed, whatever month or range is shown. Once
         ' overtime is set, Load no longer lists the row.
         SQL = "update money set overtime=?,kindcoin='' where overtime='' and cash='2'"
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("@overtime", LogDay & " " & LogTime)
         RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+        End Try
         MsgBox("關帳結清完成", MsgBoxStyle.OkOnly, "結束")
         Grid1.Rows.Clear()
 
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If pConn.State = ConnectionState.Open Then Exit Sub
         byy.Text = Trim(Str(byy.Text))
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
+        Try
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
         pConn = New Odbc.OdbcConnection(Pcoinstr)
@@ -431,8 +444,10 @@ Public Class remitele
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("@vdate", byy.Text & "-" & bmm.Text & "%")
         RFConnCom.ExecuteNonQuery()
-        RfConn.Close()
-        pConn.Close()
+        Finally
+            RfConn.Close()
+            pConn.Close()
+        End Try
         MsgBox("清除完成", MsgBoxStyle.OkOnly, "結束")
         Grid1.Rows.Clear()
     End Sub
