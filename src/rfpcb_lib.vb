@@ -286,8 +286,8 @@ Module rfpcb_lib
                 vData = 30
             Case 2  ' 判断二月份。
                 vData = 28
-                ' February gets 29 days whenever the year is divisible by 4 and 28 otherwise.
-                If DateAndTime.Year(b) Mod 4 = 0 Then
+                ' February gets 29 days in leap years (divisible by 4 but not by 100, or divisible by 400) and 28 otherwise.
+                If (DateAndTime.Year(b) Mod 4 = 0 And DateAndTime.Year(b) Mod 100 <> 0) Or DateAndTime.Year(b) Mod 400 = 0 Then
                     vData = 29
                 End If
         End Select
