@@ -182,6 +182,7 @@ Public Class toplist
         total.Text = 0
         ' Keeps the token kind from being switched until the queries finish.
         Panel1.Enabled = False
+        Try
 
         byy.Text = Trim(Str(byy.Text))
         ' Pads the month to two digits so "3" becomes "03" and the "yyyy-03%" prefix matches vdate
@@ -247,7 +248,10 @@ Public Class toplist
 
         End While
         rs.Close()
-        RfConn.Close()
+        Finally
+            RfConn.Close()
+            Panel1.Enabled = True
+        End Try
 
         ' Sorts by the token count column so the highest-intake machines come first. The load view
         ' is left unsorted.
@@ -268,6 +272,7 @@ Public Class toplist
 
         turnover.Text = 0
         Panel1.Enabled = False
+        Try
 
         byy.Text = Trim(Str(byy.Text))
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)
@@ -299,9 +304,10 @@ Public Class toplist
             Grid1.Rows.Add(rs("vdate"), "", ((rs("boxtotal")) * 1000) + rs("qtytotal"), Kind)
         End While
         rs.Close()
-        RfConn.Close()
-
-        Panel1.Enabled = True
+        Finally
+            RfConn.Close()
+            Panel1.Enabled = True
+        End Try
 
     End Sub
 
@@ -354,6 +360,8 @@ Public Class toplist
         ' Stops the success path from falling into the error handler.
         Exit Sub
 L0:
+        If rs IsNot Nothing Then rs.Close()
+        SQL2Conn.Close()
         Result = MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
     End Sub
 End Class
