@@ -221,7 +221,7 @@ Partial Public Class transfer
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 160 + ColList, RowSize * RowList)
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 210 + ColList, RowSize * RowList)
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 260 + ColList, RowSize * RowList)
-            g.DrawString(GetWord(Label5.Text, 1, 20), PF, Brushes.Black, 310 + ColList, RowSize * RowList)
+            g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 310 + ColList, RowSize * RowList)
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 360 + ColList, RowSize * RowList)
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 410 + ColList, RowSize * RowList)
             g.DrawString(GetWord(Label5.Text, 1, 8), PF, Brushes.Black, 460 + ColList, RowSize * RowList)
@@ -372,5 +372,6 @@ Partial Public Class transfer
             '頁數足夠可列印(原為1頁)
             e.HasMorePages = False
         End If
+        pFont.Dispose()
     End Sub
 End Class
