@@ -76,6 +76,8 @@ Partial Public Class transfer
         Branch_ID = ""
         RFreaderStr = tnmenu.RFreader_Str
         RfConn = New OdbcConnection(RFreaderStr)
+        rs = Nothing
+        Try
         RfConn.Open()
         ' This default stays when the system table has no row or usetime is not a valid date.
         LUseTime = "06033101"
@@ -91,9 +93,11 @@ Partial Public Class transfer
             ' followed by month, day and "01".
             If IsDate(rs.Item("usetime")) Then LUseTime = Microsoft.VisualBasic.Right("00" & Trim(Str(Year(rs.Item("usetime")) - 1911)), 2) & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(rs.Item("usetime")))), 2) & Microsoft.VisualBasic.Right("00" & Trim(Str(DateAndTime.Day(rs.Item("usetime")))), 2) & "01"
         End If
+        Finally
         ' The reader is closed before its connection.
-        rs.Close()
+        If rs IsNot Nothing Then rs.Close()
         RfConn.Close()
+        End Try
         ' Close does not stop this method, so the Chinese text conversion below still runs before
         ' the form closes.
         If Trim(Branch_ID) = "" Then
