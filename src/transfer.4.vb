@@ -39,7 +39,7 @@ Partial Public Class transfer
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) & ":" & Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
         LogDay = Trim(Str(Year(Today))) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) & "-" & Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         overtime.Text = LogDay & " " & LogTime
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Month and day are padded to two digits so that bYYMMDD matches the vdate text used in
         ' every query below, e.g. "3" becomes "03".
         bmm.Text = Microsoft.VisualBasic.Right("00" + Trim(bmm.Text), 2)
@@ -52,6 +52,7 @@ Partial Public Class transfer
         End If
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         btotal.Text = 0
         ctotal.Text = 0
         bboothout.Text = 0
@@ -305,7 +306,7 @@ Partial Public Class transfer
         ctrueout.Text = Val(cboothout.Text) - Val(cboothin.Text)
         Dim total As Long
         total = Val(btrueout.Text) * 1000 + Val(ctrueout.Text)
-        btrueout.Text = Int(total / 1000)
+        btrueout.Text = Fix(total / 1000)
         ctrueout.Text = total Mod 1000
         ' Box and loose nets are computed separately, so ctotal can fall outside 0 to 999 or have
         ' a sign opposite to btotal.
@@ -315,6 +316,11 @@ Partial Public Class transfer
         ' Merges the net into one token count, e.g. box 3 and loose -200 give 2800.
         total = Val(btotal.Text) * 1000 + Val(ctotal.Text)
         bctotal.Text = total
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+            If rs1 IsNot Nothing AndAlso Not rs1.IsClosed Then rs1.Close()
+            If RfConn.State = ConnectionState.Open Then RfConn.Close()
+        End Try
 
     End Sub
 
