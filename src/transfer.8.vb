@@ -21,6 +21,7 @@ Partial Public Class transfer
         Dim t As Integer = 10
 
         g.DrawString("(" + Me.Text + ")", TitleFont, Brushes.Black, 10 + t, 20 * RowList)
+        TitleFont.Dispose()
         RowList = RowList + 3
         g.DrawString(GetLang(tnmenu.Lang_X, "optdate") & bYYMMDD, PF, Brushes.Black, 10 + t, 20 * RowList)
         g.DrawString(Me.Label20.Text & Paycoin.CurrentRow.Cells(0).Value, PF, Brushes.Black, 300 + t, 20 * RowList)
