@@ -17,13 +17,14 @@ Public Class turnover
     Dim myerror As Exception
     Dim PressSTOP As Integer
     Dim TransferMON As Integer
+    Dim Sending As Boolean
     Private Sub turnover_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         senddata = ""
         MDBStr = tnmenu.MDB_Str
     End Sub
     ''' <summary>
-    ''' Busy-waits DT milliseconds while pumping messages, so buttons stay live and a second click
-    ''' can re-enter Send_PCB during the wait.
+    ''' Busy-waits DT milliseconds while pumping messages; Button3 and Button4 return at once
+    ''' while Sending is set.
     ''' </summary>
     Private Sub TimeDelay(ByVal DT As Long)
         Dim T, T1 As Integer
@@ -33,10 +34,10 @@ Public Class turnover
             System.Windows.Forms.Application.DoEvents()
             ' TickCount wraps to a negative value after about 24.9 days of uptime; restarting the
             ' count keeps the wait from ending early, at the cost of a longer wait.
-            If System.Environment.TickCount - T < 0 Then
+            If CLng(System.Environment.TickCount) - T < 0 Then
                 T = System.Environment.TickCount
             End If
-            If System.Environment.TickCount - T >= DT Then
+            If CLng(System.Environment.TickCount) - T >= DT Then
                 Exit Do
             End If
 
@@ -45,6 +46,7 @@ Public Class turnover
     Private Sub Send_PCB(ByVal COM_Port As Integer)
         ' Val of an empty or non-numeric port box gives 0, so nothing is sent.
         If COM_Port = 0 Then Exit Sub
+        Sending = True
         ' Any later runtime error, including in reply decoding, also lands in the "Open Error"
         ' message.
         On Error GoTo not_open
@@ -93,12 +95,16 @@ Public Class turnover
         Else
             TextBox1.Text = SelData("C", "," & rcvdata.Text, 3, 2)
         End If
+        Sending = False
         Exit Sub
 not_open:
+        Sending = False
+        If ComPort IsNot Nothing Then ComPort.Close()
         MsgBox("COM " & COM_Port & "Error", , "Open Error")
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If Sending Then Exit Sub
         Ban = "R"
         senddata = "2,2," & Asc("R")
         bDataOut(0) = Val(SelData("A", "," & senddata, 1, 1))
@@ -116,6 +122,7 @@ not_open:
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If Sending Then Exit Sub
         Ban = "C"
         senddata = "2,2," & Asc("C")
         bDataOut(0) = Val(SelData("A", "," & senddata, 1, 1))
