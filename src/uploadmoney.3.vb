@@ -261,7 +261,7 @@ Partial Public Class uploadmoney
             btrueout.Text = Val(bboothout.Text) - Val(bboothin.Text)
             ctrueout.Text = Val(cboothout.Text) - Val(cboothin.Text)
             iTotal = Val(btrueout.Text) * 1000 + Val(ctrueout.Text)
-            btrueout.Text = Int(iTotal / 1000)
+            btrueout.Text = Fix(iTotal / 1000)
             ctrueout.Text = iTotal Mod 1000
             ' Bags and loose coins are balanced separately, so ctotal can fall below zero or
             ' exceed 999.
