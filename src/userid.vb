@@ -49,6 +49,7 @@ Public Class userid
         End If
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         SQL = "select * from userid where userid=?"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         ' Appending "" turns an empty cell value into an empty string before it is bound as the
@@ -173,8 +174,10 @@ Public Class userid
                 lv21.Checked = False
             End If
         End If
-        rs.Close()
-        RfConn.Close()
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            RfConn.Close()
+        End Try
 
     End Sub
 
@@ -488,6 +491,10 @@ Public Class userid
         ' Page must advance after drawing, because the next Print call takes its starting index
         ' from it.
         Page = Page + 1
+        vbFont.Dispose()
+        vbFont1.Dispose()
+        vbFont2.Dispose()
+        BCFONT.Dispose()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
