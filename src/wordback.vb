@@ -242,6 +242,7 @@ Public Class Wordback
 
     RfConn = New Odbc.OdbcConnection(RFreaderStr)
     RfConn.Open()
+    On Error GoTo errrd
 
     SQL = "Select * from userid where userid=?"
     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
@@ -338,6 +339,7 @@ Public Class Wordback
       MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgcodeerror"), , "Error")
     End If
     rs.Close() : RfConn.Close()
+    On Error GoTo 0
     If myok = 0 Then
       Exit Sub
     End If
@@ -433,6 +435,11 @@ Public Class Wordback
         lossreport.Show()
     End Select
     Me.Close()
+    Exit Sub
+errrd:
+    If rs IsNot Nothing Then rs.Close()
+    RfConn.Close()
+    MsgBox(Err.Description, , "Error Code: " & Err.Number)
     Exit Sub
 err20:
     Select Case Err.Number
