@@ -167,5 +167,7 @@ Public Class atmreport
                 Page = 0
             End If
         End With
+        vbPrint.Dispose()
+        vbHead.Dispose()
     End Sub
 End Class

@@ -165,5 +165,7 @@ Public Class boothreport
                 Page = 0
             End If
         End With
+        vbPrint.Dispose()
+        vbHead.Dispose()
     End Sub
 End Class

@@ -229,6 +229,8 @@ Partial Public Class checkbill
         R_GR.DrawString(GetLanguage.GetWord(GetLanguage.GetLang(tnmenu.Lang_X, "msgacount"), 1, 20), R_Font, Brushes.Black, 280 + line, 20 * RowList)
         R_GR.DrawString(GetLanguage.GetWord(GetLanguage.GetLang(tnmenu.Lang_X, "msgmaker"), 1, 20), R_Font, Brushes.Black, 480 + line, 20 * RowList)
 
+        R_Font.Dispose()
+        R_BigFont.Dispose()
     End Sub
 
     Private Sub sPrintPre_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sPrintPre.Load

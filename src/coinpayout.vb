@@ -831,6 +831,8 @@ Public Class coinpayout
         ' The whole report is drawn on a single page. Rows that fall below the page bottom are not
         ' carried to another page.
         e.HasMorePages = False
+        vbFPX.Dispose()
+        vbHeadX.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

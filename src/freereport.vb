@@ -146,5 +146,7 @@ Public Class freereport
                 Page = 0
             End If
         End With
+        vbPrint.Dispose()
+        vbHead.Dispose()
     End Sub
 End Class

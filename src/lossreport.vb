@@ -147,5 +147,7 @@ Public Class lossreport
                 Page = 0
             End If
         End With
+        vbPrint.Dispose()
+        vbHead.Dispose()
     End Sub
 End Class

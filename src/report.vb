@@ -1086,6 +1086,9 @@ transerror:
             Page = 0
         End If
 
+        Ptitle1.Dispose()
+        Ptitle2.Dispose()
+        tradio.Dispose()
     End Sub
 
     Private Sub Grid1_CellErrorTextChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid1.CellErrorTextChanged
