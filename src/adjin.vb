@@ -479,7 +479,7 @@ Public Class adjin
                     RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -491,7 +491,7 @@ Public Class adjin
                     RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             TextBox1.Visible = False
             Grid1.Enabled = True

@@ -466,14 +466,14 @@ Public Class boothin
                           "where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New OdbcCommand(SQL, RfConn)
                     ' Val keeps only the leading number, so "12a" is saved as "12" and empty text
-                    ' as "0", while the grid cell below shows the text as typed.
+                    ' as "0", and the grid cell below shows the same value.
                     RFConnCom.Parameters.AddWithValue("coinbox", CStr(Val(TextBox1.Text)))
                     RFConnCom.Parameters.AddWithValue("vtime", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(6).Value & "")
                     RFConnCom.Parameters.AddWithValue("kindno", Kindno)
                     RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -486,7 +486,7 @@ Public Class boothin
                     RFConnCom.Parameters.AddWithValue("kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             TextBox1.Visible = False
             Grid1.Enabled = True

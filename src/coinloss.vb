@@ -542,7 +542,7 @@ Public Class coinloss
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
 
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -559,7 +559,7 @@ Public Class coinloss
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
 
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             TextBox1.Visible = False
             Grid1.Enabled = True

@@ -487,9 +487,8 @@ SHOW:
                     RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    ' The grid shows the text as typed, while the database gets the Val form.
-                    ' "012" is shown as 012 and stored as 12.
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    ' The grid and the database both get the Val form, so "012" becomes 12.
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 4  '搬幣枚數
                     RfConn = New OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -501,7 +500,7 @@ SHOW:
                     RFConnCom.Parameters.AddWithValue("?", Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value & "")
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
             End Select
             TextBox1.Visible = False
             Grid1.Enabled = True

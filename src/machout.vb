@@ -535,7 +535,7 @@ Public Class machout
                     RFConnCom.Parameters.AddWithValue("@vtime", "" & Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 5
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
                     RfConn.Open()
@@ -544,7 +544,7 @@ Public Class machout
                     RFConnCom.Parameters.AddWithValue("@vtime", "" & Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value)
                     RFConnCom.ExecuteNonQuery()
                     RfConn.Close()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = Val(TextBox1.Text)
                 Case 3
                     TextBox1.Text = Trim(TextBox1.Text)
                     SQL = "Select * from machcurr where machno=? and machser=?"
