@@ -434,13 +434,18 @@ Public Class machout
                 rs = RFConnCom.ExecuteReader
                 If rs.Read Then
                     TextBox1.Text = tencum.Text
-                    SQL = "update coinout set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=?"
+                    SQL = "update coinout set machno=?,machine='" & tTransfer(rs("machine")) & "',machid='',machser='',machfl='' where vtime=? and kindno=? and kindcoin=?"
                     RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
                     RFConnCom.Parameters.AddWithValue("@machno", TextBox1.Text)
                     RFConnCom.Parameters.AddWithValue("@vtime", "" & Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(7).Value)
+                    RFConnCom.Parameters.AddWithValue("@kindno", Kindno)
+                    RFConnCom.Parameters.AddWithValue("@kindcoin", Kindcoin)
                     RFConnCom.ExecuteNonQuery()
-                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(Grid1.CurrentCell.ColumnIndex).Value = TextBox1.Text
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(1).Value = TextBox1.Text
                     Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(2).Value = rs("machine")
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(10).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(3).Value = ""
+                    Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                 Else
                     TextBox1.Text = ""
                     machno.Text = ""
