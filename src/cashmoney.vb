@@ -881,7 +881,7 @@ Public Class cashmoney
                 Call TimeDelay(50) '<2015/08/04 200->50 >
                 If ReadCoin.BytesToRead <= 0 Then Exit For
                 ReDim BUF(ReadCoin.BytesToRead - 1)
-                tByte = ReadCoin.Read(BUF, 0, ReadCoin.BytesToRead)
+                tByte = ReadCoin.Read(BUF, 0, BUF.Length)
                 If tByte = 0 Then Exit For
                 For Each temp In BUF
                     OutDATA = OutDATA + temp.ToString + ","

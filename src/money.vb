@@ -1053,7 +1053,7 @@ Public Class money
                 TimeDelay(50) ' 延時50ms(0.05秒)
                 If ReadCoin.BytesToRead <= 0 Then Exit For ' 檢查有無讀值回應訊號
                 ReDim ByteData(ReadCoin.BytesToRead - 1)
-                NoOfBytesRead = ReadCoin.Read(ByteData, 0, ReadCoin.BytesToRead)
+                NoOfBytesRead = ReadCoin.Read(ByteData, 0, ByteData.Length)
                 If NoOfBytesRead = 0 Then Exit For ' 偵測有無收取數據，沒有則離開
                 For Each Svs In ByteData
                     ' Each received byte is stored as its decimal text plus a comma, so bytes
