@@ -904,8 +904,8 @@ Public Class cashmoney
             Application.DoEvents()
             ' If TickCount has moved below the start, timing restarts from now. The wait can then
             ' run longer than DT but does not end early.
-            If Environment.TickCount - Tstart < 0 Then Tstart = Environment.TickCount
-            If Environment.TickCount - Tstart >= DT Then Exit Sub
+            If CLng(Environment.TickCount) - Tstart < 0 Then Tstart = Environment.TickCount
+            If CLng(Environment.TickCount) - Tstart >= DT Then Exit Sub
         Loop
     End Sub
     ''' <summary>

@@ -473,10 +473,10 @@ CheckAgain:
         Application.DoEvents()      '解除當機
         ' A negative difference restarts the wait from the current tick count instead of ending
         ' it.
-        If System.Environment.TickCount - T < 0 Then
+        If CLng(System.Environment.TickCount) - T < 0 Then
             T = System.Environment.TickCount
         End If
-        If System.Environment.TickCount - T >= DT Then Exit Sub
+        If CLng(System.Environment.TickCount) - T >= DT Then Exit Sub
         GoTo CheckAgain
     End Sub
     Private Sub vdateupa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles vdateupa.Click

@@ -794,10 +794,10 @@ Public Class handtnmy
         NT = Environment.TickCount
         While (True)
             System.Windows.Forms.Application.DoEvents()
-            If Environment.TickCount - NT < 0 Then
+            If CLng(Environment.TickCount) - NT < 0 Then
                 NT = Environment.TickCount
             End If
-            If Environment.TickCount - NT >= DT Then
+            If CLng(Environment.TickCount) - NT >= DT Then
                 Exit While
             End If
         End While

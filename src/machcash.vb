@@ -807,10 +807,10 @@ Public Class machcash
         Do
             Call System.Windows.Forms.Application.DoEvents()
             ' A negative difference restarts timing from the current tick.
-            If Environment.TickCount - TT < 0 Then
+            If CLng(Environment.TickCount) - TT < 0 Then
                 TT = Environment.TickCount
             End If
-            If Environment.TickCount - TT >= DT Then
+            If CLng(Environment.TickCount) - TT >= DT Then
                 Exit Do
             End If
         Loop

@@ -1080,8 +1080,8 @@ Public Class money
             Application.DoEvents()
             ' A negative difference restarts the count, so the wait can run longer than DT but
             ' never ends early.
-            If (Environment.TickCount - StartTime) < 0 Then StartTime = Environment.TickCount
-            If (Environment.TickCount - StartTime) >= DT Then Exit Do
+            If (CLng(Environment.TickCount) - StartTime) < 0 Then StartTime = Environment.TickCount
+            If (CLng(Environment.TickCount) - StartTime) >= DT Then Exit Do
         Loop
     End Sub
     ''' <summary>
