@@ -706,20 +706,19 @@ Public Class cashmoney
     Private Sub eddate()
         RfConn = New Odbc.OdbcConnection(RFreaderStr)
         RfConn.Open()
-        ' Moves every open row (empty overtime and coinno) to the new batch date, then reloads the
-        ' grid from the same set.
-        SQL = "update money set vdate=? where overtime='' and coinno=''"
+        ' Moves every open cash row to the new batch date, then reloads the grid from the same set.
+        SQL = "update money set vdate=? where overtime='' and cash='1'"
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("@vdate", TNdate.Text)
         RFConnCom.ExecuteNonQuery()
-        SQL = "select * from money where overtime='' and coinno='' order by dataser "
+        SQL = "select * from money where overtime='' and cash='1' order by dataser "
         RFConnCom = New Odbc.OdbcCommand(SQL, RfConn)
         rs = RFConnCom.ExecuteReader
         Grid1.Rows.Clear()
         KNo = 0
         Do While rs.Read
             KNo = KNo + 1
-            Grid1.Rows.Insert(0, KNo, rs!vdate, rs!machno, rs!machine, rs!begmeter, rs!endmeter, rs!coinqty, rs!vtime)
+            Grid1.Rows.Insert(0, KNo, rs!vdate, rs!machno, rs!machine, rs!machser, rs!endmeter, rs!coinqty, rs!vtime, rs!machid, rs!begmeter, rs!machfl)
 
         Loop
         rs.Close()

@@ -629,22 +629,19 @@ Public Class handtnmy
     Private Sub eddate()
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
-        ' This filter is only overtime='', which is wider than the cash and ban filter used by the
-        ' load and close.
-        SQL = "update money set vdate=? where overtime=''"
+        ' This filter is the cash and ban filter used by the load and close.
+        SQL = "update money set vdate=? where overtime='' and cash='0' and ban='1'"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("vdate", TNdate.Text)
         RFConnCom.ExecuteNonQuery()
-        SQL = "select * from money where overtime='' order by dataser "
+        SQL = "select * from money where overtime='' and cash='0' and ban='1' order by dataser "
         RFConnCom = New OdbcCommand(SQL, RfConn)
         rs = RFConnCom.ExecuteReader
         Grid1.Rows.Clear()
         KNo = 0
         While rs.Read
             KNo = KNo + 1
-            ' This reload fills cells 0-7 only and puts begmeter in cell 4. Cells 8-10 stay empty
-            ' until the form is opened again.
-            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"))
+            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("machser"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("begmeter"), rs("machfl"))
         End While
         rs.Close()
         RfConn.Close()

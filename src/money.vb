@@ -828,20 +828,20 @@ Public Class money
         machid.Focus()
     End Sub
     ''' <summary>
-    ''' This moves every open row (no overtime, no coinno) to the date in TNdate and reloads the
-    ''' grid from the database.
+    ''' This moves every open row of this screen to the date in TNdate and reloads the grid from
+    ''' the database.
     ''' </summary>
     Private Sub eddate()
         Dim Retstr As String
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
 
-        SQL = "update money set vdate=? where overtime='' and coinno=''"
+        SQL = "update money set vdate=? where overtime='' and cash='0' and ban='0'  and coinno=''"
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.Parameters.AddWithValue("vdate", TNdate.Text)
         RFConnCom.ExecuteNonQuery()
 
-        SQL = "select * from money where overtime='' and coinno='' order by dataser "
+        SQL = "select * from money where overtime='' and cash='0' and ban='0'  and coinno='' order by dataser "
         RFConnCom = New OdbcCommand(SQL, RfConn)
         rs = RFConnCom.ExecuteReader()
 
@@ -849,7 +849,7 @@ Public Class money
         KNo = 0
         Do While rs.Read
             KNo = KNo + 1
-            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("begmeter"), rs("endmeter"), rs("coinqty"), rs("vtime"))
+            Grid1.Rows.Insert(0, KNo, rs("vdate"), rs("machno"), rs("machine"), rs("machser"), rs("endmeter"), rs("coinqty"), rs("vtime"), rs("machid"), rs("begmeter"), rs("machfl"))
 
         Loop
         rs.Close()
