@@ -76,9 +76,10 @@ Partial Public Class checkbill
         RFConnCom.Parameters.AddWithValue("@kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader
         ' Transfers come in date order. The days before the chosen day are added to the saved
-        ' stock, and reading stops at the chosen day itself.
+        ' stock, and reading stops at the chosen day or a later one.
+        Tday.Text = coinTotal
         Do While rs.Read
-            If rs("vdate") = bYYMMDD Then
+            If rs("vdate") >= bYYMMDD Then
                 ' When the chosen day is the first transfer, Tday shows the saved stock alone, but
                 ' only if Tday was empty or zero.
                 If Val(Tday.Text) = 0 Then Tday.Text = Val(bsavetotal.Text) * 1000 + Val(csavetotal.Text)

@@ -110,9 +110,10 @@ Partial Public Class transfer
         RFConnCom.Parameters.AddWithValue("@kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader
         ' Rows come in vdate order. Days before the chosen day are added to the opening balance,
-        ' and reading stops at the first row of the chosen day.
+        ' and reading stops at the first row of the chosen day or a later one.
+        Tday.Text = loss
         Do While rs.Read
-            If rs("vdate") = bYYMMDD Then
+            If rs("vdate") >= bYYMMDD Then
                 If Val(Tday.Text) = 0 Then
                     Tday.Text = Val(bsavetotal.Text) * 1000 + Val(csavetotal.Text)
                 End If

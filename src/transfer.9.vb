@@ -90,11 +90,12 @@ Partial Public Class transfer
         RFConnCom.Parameters.AddWithValue("@vdate", byy.Text & "-" & bmm.Text & "%")
         RFConnCom.Parameters.AddWithValue("@kindcoin", KindCoin)
         rs = RFConnCom.ExecuteReader()
+        Tday.Text = runTotal
         Do While rs.Read()
             ' Rows come in vdate order, so every earlier day of the month has been added by the
-            ' time the chosen date is reached. Tday falls back to last month's saved stock only
-            ' when it is still 0.
-            If rs("vdate") = bYYMMDD Then
+            ' time the chosen date or a later one is reached. Tday falls back to last month's
+            ' saved stock only when it is still 0.
+            If rs("vdate") >= bYYMMDD Then
                 If Val(Tday.Text) = 0 Then
                     Tday.Text = Val(bsavetotal.Text) * 1000 + Val(csavetotal.Text)
                 End If
