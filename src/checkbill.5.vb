@@ -17,8 +17,7 @@ Partial Public Class checkbill
             KindCoin = "*"
             Kind = gcoin.Text
         End If
-        ' Str puts a leading space before non-negative numbers, and Trim removes it.
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Two-digit padding is needed because vdate is matched as text, both by the LIKE month
         ' prefix and by the equality test below. For example, 3 becomes 03.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)

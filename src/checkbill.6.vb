@@ -4,7 +4,7 @@ Partial Public Class checkbill
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim Total As Long
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Pads month and day to two digits, e.g. "3" becomes "03", so the date string reads as
         ' yyyy-MM-dd.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)

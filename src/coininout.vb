@@ -133,10 +133,10 @@ Public Class coininout
         ' Month and day are zero-padded to two digits (e.g. "3" becomes "03"). The string
         ' comparison against vdate, the LIKE pattern and the date-column sort all depend on this
         ' fixed yyyy-mm-dd text form.
-        byy.Text = Trim(Str(byy.Text))    'yyyy
+        byy.Text = Trim(byy.Text)    'yyyy
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2) 'mm
         bdd.Text = Microsoft.VisualBasic.Right("00" & Trim(bdd.Text), 2)    'dd
-        eyy.Text = Trim(Str(eyy.Text))    'yyyy
+        eyy.Text = Trim(eyy.Text)    'yyyy
         emm.Text = Microsoft.VisualBasic.Right("00" & Trim(emm.Text), 2) 'mm
         edd.Text = Microsoft.VisualBasic.Right("00" & Trim(edd.Text), 2)    'dd
 

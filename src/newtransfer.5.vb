@@ -30,7 +30,7 @@ Partial Public Class newtransfer
             Kind = GetLang(tnmenu.Lang_X, "goldtoken")
         End If
 
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Pads month and day to two digits, so "3" becomes "03". This lets the built date equal
         ' the stored vdate text and the LIKE prefix match.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)

@@ -153,7 +153,7 @@ Public Class remitele
         If pConn.State = ConnectionState.Open Then Exit Sub
 
         LogDay = Trim(Str(DatePart(DateInterval.Year, Today))) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Month, Today))), 2) & "-" & Strings.Right("00" & Trim(Str(DatePart(DateInterval.Day, Today))), 2)
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
 
         bYYMMDD = byy.Text & "-" & bmm.Text
@@ -346,7 +346,7 @@ Public Class remitele
 
     Private Sub date_1_CheckedChanged(sender As Object, e As EventArgs) Handles date_1.CheckedChanged
         If pConn.State = ConnectionState.Open Then Exit Sub
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text
         If Not IsDate(bYYMMDD & "-01") Then Exit Sub
@@ -359,7 +359,7 @@ Public Class remitele
 
     Private Sub date_2_CheckedChanged(sender As Object, e As EventArgs) Handles date_2.CheckedChanged
         If pConn.State = ConnectionState.Open Then Exit Sub
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text
 
@@ -372,7 +372,7 @@ Public Class remitele
 
     Private Sub date_3_CheckedChanged(sender As Object, e As EventArgs) Handles date_3.CheckedChanged
         If pConn.State = ConnectionState.Open Then Exit Sub
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text
         If Not IsDate(bYYMMDD & "-01") Then Exit Sub
@@ -384,7 +384,7 @@ Public Class remitele
 
     Private Sub date_4_CheckedChanged(sender As Object, e As EventArgs) Handles date_4.CheckedChanged
         If pConn.State = ConnectionState.Open Then Exit Sub
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text
         If Not IsDate(bYYMMDD & "-01") Then Exit Sub ',要如何才能確定他有這天,不然先把5換成28日期,用4號沒問題,但日期超過會很麻煩,故月份先換31號,就沒問題

@@ -30,8 +30,7 @@ Partial Public Class transfer
             Kind = GetLang(tnmenu.Lang_X, "goldtoken")
         End If
 
-        ' Str puts a leading space before positive numbers, which Trim removes.
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Pad to two digits, for example 5 becomes 05, so the text matches stored vdate values in
         ' the LIKE and equality tests.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)

@@ -17,7 +17,7 @@ Partial Public Class transfer
         End If
         Label56.Text = Kind
         Button6.Visible = True
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' Month and day are padded to two digits, "3" becoming "03", so the text matches the
         ' stored date strings.
         bmm.Text = Microsoft.VisualBasic.Right("00" & Trim(bmm.Text), 2)

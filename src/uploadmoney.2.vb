@@ -136,7 +136,7 @@ Partial Public Class uploadmoney
             NewTable = False
         End If
 
-        byy.Text = Trim(Str(byy.Text))
+        byy.Text = Trim(byy.Text)
         ' The month is padded or cut to two characters, e.g. "3" becomes "03".
         bmm.Text = Strings.Right("00" & Trim(bmm.Text), 2)
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & "01"
