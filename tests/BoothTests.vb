@@ -154,6 +154,13 @@ Module BoothTests
         F.TextBox1.Text = "02"
         Press(F.TextBox1, Chr(13))
         Check(Db("select concat(machser,machid,machfl) from coinin where vtime='2000-01-01 08:00:04'") = "02ID964B3F", "serial not corrected")
+        Db("insert into coinin (kindno,kindcoin,vdate,vtime,overtime,machno,machine,machid) values ('7','',?,'2000-01-01 08:00:04','','965','兌幣機965','ID965')", CDate(Today).AddDays(-1).ToString("yyyy-MM-dd"))
+        DoubleClickCell(F.Grid1, 0, 3)
+        F.Button3.PerformClick()
+        F.tencum.Text = "964"
+        F.chok.PerformClick()
+        Check(Db("select concat(machno,machid) from coinin where kindno='7' and vtime='2000-01-01 08:00:04'") = "965ID965", "another kind's row changed")
+        Check(F.Grid1.Rows(0).Cells(1).Value = "964" AndAlso F.Grid1.Rows(0).Cells(3).Value = 0 AndAlso F.Grid1.Rows(0).Cells(9).Value = "", "keypad code not put in the code cell")
         F.vdateup.PerformClick()
         Wait()
         Check(F.vdate.Text = Today, "date not stepped back: " & F.vdate.Text)
