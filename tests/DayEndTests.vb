@@ -67,12 +67,15 @@ Module DayEndTests
 
     Sub TransferUploadErrorListsAudit()
         StoreDay("2024-05-08")
+        ' The counter gets back 200 more than it drew: no box less, 200 tokens less.
+        Db("update coinin set coinbox=5 where vdate='2024-05-08' and kindno='1'")
         Db("insert into checkbill (vdate,overtime,kindcoin,bcoinin,ccoinin,btotal,ctotal,userid) values ('2024-05-08','2024-05-08 12:00:00','',1,100,1,100,'aud1'),('2024-05-08','2024-05-08 15:00:00','',2,0,2,0,'aud2')")
         Dim Saved = Menu.INtraNet2_Str
         Try
             ' The head office cannot be reached.
             Menu.INtraNet2_Str = Saved.Replace("127.0.0.1", "127.0.0.9")
             Dim F = Compute("2024-05-08")
+            Check(F.btrueout.Text = "0" AndAlso F.ctrueout.Text = "-200", "counter net: " & F.btrueout.Text & "/" & F.ctrueout.Text)
             Answer(DialogResult.Yes)
             F.Button2.PerformClick()
             Wait()
@@ -118,6 +121,11 @@ Module DayEndTests
         Check(Pdf.Contains("交班結帳") AndAlso Pdf.Contains("3800") AndAlso Pdf.Contains("supervis"), "day list print: " & Pdf)
         Pdf = PrintFromPreview(F.Button6, F.sPrintPre)
         Check(Pdf.Contains("2024-05-09"), "sign-off print: " & Pdf)
+        ' A day without a hand-over opens with the carried stock, not with the later days'.
+        F.bdd.Text = "06"
+        F.Button7.PerformClick()
+        Wait()
+        Check(Val(F.Tday.Text) = Val(F.bsavetotal.Text) * 1000 + Val(F.csavetotal.Text), "opening stock: " & F.Tday.Text)
     End Sub
 
     Sub CheckbillSnapshotAndLedger()
