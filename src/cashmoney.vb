@@ -192,9 +192,8 @@ Public Class cashmoney
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim KWHL1 As Long, KWHL2 As Long, KWHLs As Long, Round As Integer, NewRow As Boolean
-        ' State 1 is ConnectionState.Open. Leave while the shared connection is still held by
-        ' another handler.
-        If RfConn.State = 1 Then Exit Sub
+        ' Leave while the shared connection is still held by another handler.
+        If RfConn.State = ConnectionState.Open Then Exit Sub
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
         LogDay = Trim(Str(Year(Today))) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Month(Today))), 2) + "-" + Microsoft.VisualBasic.Right("00" + Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(Today))), 2)
         If NewRow Then Exit Sub
@@ -661,7 +660,7 @@ Public Class cashmoney
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If Grid1.Rows.Count = 0 Then Exit Sub
-        If RfConn.State = 1 Then Exit Sub
+        If RfConn.State = ConnectionState.Open Then Exit Sub
         Result = MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "closedatayesno") + Kind.Text, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "End")
         If Result = MsgBoxResult.No Then Exit Sub
         LogTime = Microsoft.VisualBasic.Right("00" + Trim(Str(Hour(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Minute(TimeOfDay))), 2) + ":" + Microsoft.VisualBasic.Right("00" + Trim(Str(Second(TimeOfDay))), 2)
@@ -737,7 +736,7 @@ Public Class cashmoney
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If Asc(e.KeyChar) = 13 Then
-            If RfConn.State = 1 Then Exit Sub
+            If RfConn.State = ConnectionState.Open Then Exit Sub
             ' Column 2 looks up the new machno and rewrites machine, machid, machser and machfl
             ' from machcurr. Column 4 looks up the new machser under the row's existing machno.
             Select Case Grid1.CurrentCell.ColumnIndex

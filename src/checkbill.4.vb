@@ -5,9 +5,8 @@ Partial Public Class checkbill
 
     '================================================================================
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' ConnectionState.Open is 1, so a click is ignored while the connection from an earlier
-        ' save is still open.
-        If RfConn.State = 1 Then Exit Sub
+        ' A click is ignored while the connection from an earlier save is still open.
+        If RfConn.State = ConnectionState.Open Then Exit Sub
 
 
         Listcheck = 1
@@ -21,7 +20,7 @@ Partial Public Class checkbill
         End If
         ' Checked again because DownTransfer runs in between and the connection state may have
         ' changed.
-        If RfConn.State() = 1 Then Exit Sub
+        If RfConn.State = ConnectionState.Open Then Exit Sub
 
         Label16.Text = 0
         byy.Text = Trim(byy.Text)

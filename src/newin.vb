@@ -196,9 +196,9 @@ Public Class newin
             Kind.BackColor = Color.Gold
             Kindcoin = "*"
         End If
-        ' State 1 is ConnectionState.Open. While a reload is still running, the kind label has
-        ' already flipped but the grid is not reloaded.
-        If RfConn.State = 1 Then Exit Sub
+        ' While a reload is still running, the kind label has already flipped but the grid is not
+        ' reloaded.
+        If RfConn.State = ConnectionState.Open Then Exit Sub
         If IsDate(vdate.Text) Then
             Grid1.Rows.Clear()
             RfConn = New Odbc.OdbcConnection(RFreaderStr)
@@ -406,7 +406,7 @@ Public Class newin
 
         If Asc(e.KeyChar) = 13 Then
             ' Enter does nothing while WinGiftConn is open.
-            If WinGiftConn.State = 1 Then Exit Sub
+            If WinGiftConn.State = ConnectionState.Open Then Exit Sub
             Select Case Grid1.CurrentCell.ColumnIndex
                 Case 3
                     RfConn = New Odbc.OdbcConnection(RFreaderStr)
@@ -518,7 +518,7 @@ Public Class newin
     ''' one does not filter on overtime.
     ''' </summary>
     Private Sub vdateup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdateup.Click
-        If RfConn.State = 1 Then Exit Sub
+        If RfConn.State = ConnectionState.Open Then Exit Sub
         If IsDate(vdate.Text) Then
             vdate.Text = Trim(Str(Year(DateAdd("d", 1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", 1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", 1, vdate.Text)))), 2)
             Grid1.Rows.Clear()
@@ -542,7 +542,7 @@ Public Class newin
     ''' Steps the date back one day and reloads, also without the overtime filter.
     ''' </summary>
     Private Sub vdatedown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vdatedown.Click
-        If RfConn.State = 1 Then Exit Sub
+        If RfConn.State = ConnectionState.Open Then Exit Sub
         If IsDate(vdate.Text) Then
             vdate.Text = Trim(Str(Year(DateAdd("d", -1, vdate.Text)))) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Month(DateAdd("d", -1, vdate.Text)))), 2) & "-" & Microsoft.VisualBasic.Right("00" & Trim(Str(Microsoft.VisualBasic.DateAndTime.Day(DateAdd("d", -1, vdate.Text)))), 2)
             Grid1.Rows.Clear()
