@@ -153,7 +153,7 @@ Public Class newturnover
     ''' Rows without a matching bb1/bd2 record are skipped, and Label1 counts the rows added.
     ''' </summary>
     Private Sub downmach()
-        On Error GoTo Err_Renamed
+        On Error GoTo errmsg
         Dim kind1 As Integer = 0
         Dim XKIND As String = ""
         ' DoEvents in the loop lets other clicks run. An open SQLConn means a load is already in
@@ -244,7 +244,7 @@ Public Class newturnover
         Grid2.Columns(1).Frozen = True
         Grid2.Columns(3).Frozen = True
         Exit Sub
-Err_Renamed:
+errmsg:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
         SQL2Conn.Close()
         SQLConn.Close()
@@ -336,7 +336,7 @@ Err_Renamed:
             Grid1.Enabled = True
             Exit Sub
         End If
-        On Error GoTo Err_Renamed
+        On Error GoTo errmsg
         SQLConn = New Data.Odbc.OdbcConnection(INtranetStr)
         SQLConn.Open()
         Dim begYYMMDD As String
@@ -434,7 +434,7 @@ Err_Renamed:
         Button4.Enabled = True
         Grid1.Enabled = True
         Exit Sub
-Err_Renamed:
+errmsg:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
         SQLConn.Close()
         RfConn.Close()
@@ -466,7 +466,7 @@ Err_Renamed:
         If Grid2.Rows.Count = 0 Then Exit Sub
         Button4.Enabled = False
         Grid1.Enabled = False
-        On Error GoTo Err_Renamed
+        On Error GoTo errmsg
         Dim begYYMMDD As String
         Dim endYYMMDD As String
         Dim endday As Date = DateAdd("d", 1, CDate(enddate.Text))
@@ -502,7 +502,7 @@ Err_Renamed:
         Button4.Enabled = True
         Grid1.Enabled = True
         Exit Sub
-Err_Renamed:
+errmsg:
         MsgBox(Err.Description, , "Error Code: " & Err.Number)
         RfConn.Close()
         Button4.Enabled = True
