@@ -173,11 +173,11 @@ Public Class atmin
         ' The date must be exactly 10 characters with no spaces, the yyyy-mm-dd form, before
         ' IsDate is tried.
         If Not Len(vdate.Text) = 10 Or IsDateBad = 1 Then
-            MsgBox("日期格式不對(yyyy-mm-dd)", 0 + 0, "Error")
+            MsgBox("日期格式不對(yyyy-mm-dd)", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
         If Not IsDate(vdate.Text) Then
-            MsgBox("日期有誤", 0 + 0, "Error")
+            MsgBox("日期有誤", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
 
@@ -192,7 +192,7 @@ Public Class atmin
             Exit Sub
         End If
         If machid1.Text = "" Then
-            MsgBox("機台ID有誤", 0 + 0, "Error")
+            MsgBox("機台ID有誤", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
 
@@ -496,13 +496,13 @@ Public Class atmin
                 If Len(tencum.Text) = 8 Then
                     LogDay = Mid(tencum.Text, 1, 4) & "-" & Mid(tencum.Text, 5, 2) & "-" & Mid(tencum.Text, 7, 2)
                     If Not IsDate(LogDay) Then
-                        MsgBox("日期有誤", 0 + 0, "Error")
+                        MsgBox("日期有誤", MsgBoxStyle.OkOnly, "Error")
                         Exit Sub
                     Else
                         vdate.Text = tencum.Text
                     End If
                 Else
-                    MsgBox("日期有誤", 0 + 0, "Error")
+                    MsgBox("日期有誤", MsgBoxStyle.OkOnly, "Error")
                     Exit Sub
 
 
@@ -516,7 +516,7 @@ Public Class atmin
                 If Me.machid1.Text = "" Then
                     TextBox1.Text = ""
                     machno.Text = ""
-                    MsgBox("無此機台代碼", 0 + 0, "Error")
+                    MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                 Else
                     coinbox.Focus()
                 End If
@@ -548,7 +548,7 @@ Public Class atmin
                 Else
                     TextBox1.Text = ""
                     machno.Text = ""
-                    MsgBox("無此機台代碼", 0 + 0, "Error")
+                    MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                 End If
                 rs.Close()
                 RfConn.Close()
@@ -634,7 +634,7 @@ Public Class atmin
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(9).Value = ""
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = ""
                     Else
-                        MsgBox("無此機台代碼", 0 + 0, "Error")
+                        MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                     End If
                     rs.Close()
                     RfConn.Close()
@@ -687,7 +687,7 @@ Public Class atmin
                         Me.Grid1.Rows(Grid1.CurrentCell.RowIndex).Cells(11).Value = rs("machfl")
 
                     Else
-                        MsgBox("無此機台代碼", 0 + 0, "Error")
+                        MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                     End If
                     rs.Close()
                     RfConn.Close()
@@ -788,7 +788,7 @@ Public Class atmin
                     machser1.Text = ""
                     machfl1.Text = ""
                     Label9.Text = ""
-                    MsgBox("無此機台代碼", 0 + 0, "Error")
+                    MsgBox("無此機台代碼", MsgBoxStyle.OkOnly, "Error")
                 End If
                 rs1.Close()
                 WinGiftConn.Close()
@@ -830,7 +830,7 @@ Public Class atmin
                 coinbox.Focus()
             Else
                 machser.Text = ""
-                MsgBox("無此機台序號", 0 + 0, "Error")
+                MsgBox("無此機台序號", MsgBoxStyle.OkOnly, "Error")
                 machser.Focus()
             End If
             rs.Close()

@@ -47,7 +47,7 @@ Partial Public Class transfer
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & bdd.Text
         ' An invalid date stops here, before any connection is opened or any row is deleted.
         If IsDate(bYYMMDD) = False Then
-            MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgdateerror"), 0 + 0, "Error")
+            MsgBox(GetLanguage.GetLang(tnmenu.Lang_X, "msgdateerror"), MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
         RfConn = New OdbcConnection(RFreaderStr)
@@ -103,7 +103,7 @@ Partial Public Class transfer
         Do While rs1.Read = True
             Application.DoEvents()
             ' A blank machid only shows a warning. The update below still runs for that id.
-            If Trim(rs1.Item("machid")) = "" Then MsgBox("開箱機台ID有誤,請檢查本日明細", 0 + 0, "Error")
+            If Trim(rs1.Item("machid")) = "" Then MsgBox("開箱機台ID有誤,請檢查本日明細", MsgBoxStyle.OkOnly, "Error")
             bi1range = ""
             SQL = "Select * from machcurr where machid=?"
             RFConnCom = New OdbcCommand(SQL, RfConn)

@@ -120,7 +120,7 @@ Partial Public Class uploadmoney
         RfConn.Close()
         ' An empty brano closes the form before any posting can run.
         If Trim(Branch_ID) = "" Then
-            MsgBox("店碼未設", 0 + 0, "Error")
+            MsgBox("店碼未設", MsgBoxStyle.OkOnly, "Error")
             Me.Close()
             Exit Sub
         End If
@@ -142,7 +142,7 @@ Partial Public Class uploadmoney
         bYYMMDD = byy.Text & "-" & bmm.Text & "-" & "01"
         ' This check must pass before CDate and Last_Date are applied to bYYMMDD below.
         If IsDate(bYYMMDD) = False Then
-            MsgBox("日期有誤", 0 + 0, "Error")
+            MsgBox("日期有誤", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
         ' Last_Date's result is padded to two digits to form the last day of the month. For
@@ -254,6 +254,6 @@ Partial Public Class uploadmoney
             Transday()
 
         Next
-        MsgBox("結束", 0 + 0, "END")
+        MsgBox("結束", MsgBoxStyle.OkOnly, "END")
     End Sub
 End Class

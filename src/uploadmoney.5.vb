@@ -263,7 +263,7 @@ Partial Public Class uploadmoney
             SQL2Conn.Close()
             SQLConn.Close()
         Else
-            MsgBox("僅完成交班作業", 0 + 0, "完成")
+            MsgBox("僅完成交班作業", MsgBoxStyle.OkOnly, "完成")
         End If
         RfConn.Close()
         Exit Sub
@@ -274,6 +274,6 @@ UploadError:
         SQL2Conn.Close()
         SQLConn.Close()
         RfConn.Close()
-        MsgBox(Err.Description & "(上傳有誤,僅完成交班作業)", 0 + 0, "Error Code: " & Err.Number)
+        MsgBox(Err.Description & "(上傳有誤,僅完成交班作業)", MsgBoxStyle.OkOnly, "Error Code: " & Err.Number)
     End Sub
 End Class
