@@ -1,4 +1,0 @@
-Partial Class checkbill
-    Inherits System.Windows.Forms.Form
-
-End Class
