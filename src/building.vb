@@ -350,8 +350,9 @@ Public Class building
         RFConnCom = New OdbcCommand(SQL, RfConn)
         RFConnCom.ExecuteNonQuery()
         ' After a rebuild this is the only account; its lv01 to lv21 columns take the default 1.
-        SQL = "insert into userid (name,userid,code,opertor) values ('supervisor','supervisor','1127','supervisor')"
+        SQL = "insert into userid (name,userid,code,opertor) values ('supervisor','supervisor',?,'supervisor')"
         RFConnCom = New OdbcCommand(SQL, RfConn)
+        RFConnCom.Parameters.AddWithValue("@code", My.Settings.SupervisorCode)
         RFConnCom.ExecuteNonQuery()
 
         SQL = "drop table if exists coinsave"

@@ -159,6 +159,7 @@ Public Class coininout
 
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
 
         Dim lastyymm As String
         Dim lastmonth As String
@@ -312,8 +313,6 @@ Public Class coininout
         Loop
         rs.Close()
 
-        RfConn.Close()
-
         ' The rows come from three separate queries and are merged by sorting on the date column
         ' alone. Zero-padded yyyy-mm-dd text sorts in date order.
         Grid1.Sort(Grid1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
@@ -323,6 +322,10 @@ Public Class coininout
             Grid1.Rows(k).Cells(5).Value = realtotal + Val(Grid1.Rows(k).Cells(3).Value) * 1000 + Val(Grid1.Rows(k).Cells(4).Value)
             realtotal = Grid1.Rows(k).Cells(5).Value
         Next
+        Finally
+        ' Closing here, even after an error, lets the check at the top accept the next click.
+        RfConn.Close()
+        End Try
 
 
     End Sub

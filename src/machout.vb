@@ -628,6 +628,8 @@ Public Class machout
                 Catch myerror As Exception
 
                     MsgBox("無法連線到資料庫:" & myerror.Message)
+                    rs.Close()
+                    RfConn.Close()
                     Exit Sub
                 End Try
                 SQL = "Select * from MACHINE where machno=?"

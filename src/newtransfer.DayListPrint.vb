@@ -1,9 +1,12 @@
 Partial Public Class newtransfer
     Inherits System.Windows.Forms.Form
 
+    ' The first Paycoin row of the page being printed; 0 again after the last page.
+    Dim PrintRow As Integer
+
     ''' <summary>
-    ''' Draws the whole report in one pass and always on a single page. When Paycoin has no rows,
-    ''' only the title, the dates and the two day fields are printed, with no table and no sign-off
+    ''' Draws the report, each page with the Paycoin rows that fit. When Paycoin has no rows, only
+    ''' the title, the dates and the two day fields are printed, with no table and no sign-off
     ''' captions.
     ''' </summary>
     Private Sub tPrintDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles tPrintDoc.PrintPage
@@ -243,7 +246,7 @@ Partial Public Class newtransfer
             g.DrawString("┤", PF, Brushes.Black, 755 + ClickAddX, Width * RowList)
             ' Each Paycoin row uses two 10 px rows: one for the values and one for the separator
             ' rule below it.
-            For i3 = 0 To Paycoin.Rows.Count - 1
+            For i3 = PrintRow To Paycoin.Rows.Count - 1
                 RowList = RowList + 1
                 ' Mid keeps up to 12 characters starting at the fourth, so the first three
                 ' characters of cell 0 never print. A value shorter than four characters prints as
@@ -305,6 +308,12 @@ Partial Public Class newtransfer
                 g.DrawString("┼", PF, Brushes.Black, 605 + ClickAddX, Width * RowList)
                 g.DrawString("┼", PF, Brushes.Black, 655 + ClickAddX, Width * RowList)
                 g.DrawString("┤", PF, Brushes.Black, 755 + ClickAddX, Width * RowList)
+                ' A row that would pass the bottom margin goes on the next page.
+                If i3 < Paycoin.Rows.Count - 1 And Width * (RowList + 2) > e.MarginBounds.Bottom Then
+                    PrintRow = i3 + 1
+                    e.HasMorePages = True
+                    Exit Sub
+                End If
             Next
             ' After the last data row's separator, the closing border is drawn one more 10 px row
             ' lower.
@@ -344,9 +353,8 @@ Partial Public Class newtransfer
                 g.DrawString("Turnover By", PF, Brushes.Black, 400 + ClickAddX, Width * RowList)
                 g.DrawString("Approved By", PF, Brushes.Black, 600 + ClickAddX, Width * RowList)
             End If
-            ' The report never continues onto another page. Rows that run past the bottom of the
-            ' page are not printed.
             e.HasMorePages = False
+            PrintRow = 0
         End If
 
     End Sub

@@ -940,7 +940,7 @@ transerror:
             Exit Sub
         End If
         ' Paging and total state are reset here before every print or preview. PrintPage itself
-        ' resets only Page, on its last page.
+        ' resets Page, tRowList and TNMTotal on its last page.
         TotalLines = 0 : Page = 0
         Count = 0 : Lines = 50 : RowList = 0 : TNMTotal = 0 : tRowList = 0
         ' PTdata columns: 0 line no, 1 vdate, 2 machno, 3 machser, 4 machine, 5 endmeter (cell 6),
@@ -1044,8 +1044,8 @@ transerror:
             End If
         Next I
         ' When rows remain, only the signature line is drawn and another page is requested. The
-        ' last page adds the total. Page is reset to 0 there so the next print starts from the
-        ' first row.
+        ' last page adds the total. Page, tRowList and TNMTotal are reset there, so the next print,
+        ' such as one from the preview window, starts again from the first row.
         If Count + Lines < TotalLines Then
             RowList = RowList + 1
             RT = 10
@@ -1083,7 +1083,7 @@ transerror:
                 g.DrawString("Approved By:", Ptitle1, Brushes.Black, 610 + RT, 20 * RowList)
             End If
             e.HasMorePages = False
-            Page = 0
+            Page = 0 : tRowList = 0 : TNMTotal = 0
         End If
 
         Ptitle1.Dispose()

@@ -348,9 +348,9 @@ Module rfpcb_lib
                 iLoop += 1
             Next
             ' Only the high byte is tested, so a character such as U+5C4F (high byte 92, low byte
-            ' 0x4F) is written followed by a backslash. Characters whose low byte is 0 go to the
-            ' quote and backslash doubling below.
-            If iByte(0) > 0 Then
+            ' 0x4F) is written followed by a backslash. ASCII characters, whose high byte is 0, go
+            ' to the quote and backslash doubling below.
+            If iByte(1) > 0 Then
                 tav = Val(iByte(1))
                 If tav = 92 Then  '反斜杠
                     If iByte(0) <> 13 Then

@@ -845,7 +845,7 @@ Public Class tnmenu
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim password As String
         password = InputBox("password")
-        If password = "1127" Then
+        If password = My.Settings.ScreenPassword Then
             turnover.Show()
         End If
     End Sub
@@ -968,7 +968,7 @@ Public Class tnmenu
     Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
         Dim password As String
         password = InputBox("password")
-        If password = "1127" Then
+        If password = My.Settings.ScreenPassword Then
             machmoney.Show()
         End If
     End Sub

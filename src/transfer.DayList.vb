@@ -66,6 +66,7 @@ Partial Public Class transfer
         Paycoin.Rows.Clear()
         RfConn = New OdbcConnection(RFreaderStr)
         RfConn.Open()
+        Try
         Label43.Text = bYYMMDD
         SQL = "select * from coinsave where tdate=? and kindcoin=?"
         RFConnCom = New OdbcCommand(SQL, RfConn)
@@ -166,7 +167,10 @@ Partial Public Class transfer
             closs2 = rs("ccoinin") + rs("cboothin") - rs("cboothout") + rs("catmin") - rs("catmout") - rs("cmachout") + rs("cnewin") - rs("cnewout") - rs("cfreeout") - rs("closs")
         Loop
         rs.Close()
+        Finally
+        ' Closing here, even after an error, lets the check at the top accept the next click.
         RfConn.Close()
+        End Try
         If Paycoin.Rows.Count > 1 Then Paycoin.CurrentCell = Paycoin.Rows(Paycoin.Rows.Count - 1).Cells(1)
     End Sub
 

@@ -1,10 +1,13 @@
 Partial Public Class transfer
     Inherits System.Windows.Forms.Form
 
+    ' The first Paycoin row of the page being printed; 0 again after the last page.
+    Dim PrintRow As Integer
+
     ''' <summary>
-    ''' Draws the whole report on one page: a title, the opening and print dates, the period, then a
-    ''' ruled table with one row per Paycoin grid row and the signature captions. Coordinates are in
-    ''' the printer's default unit of hundredths of an inch.
+    ''' Draws the report: on every page a title, the opening and print dates, the period, then a
+    ''' ruled table with the Paycoin grid rows that fit, and after the last row the signature
+    ''' captions. Coordinates are in the printer's default unit of hundredths of an inch.
     ''' </summary>
     Private Sub tPrintDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles tPrintDoc.PrintPage
         '宣告 Font
@@ -257,10 +260,9 @@ Partial Public Class transfer
 
             '內容最開始
             '列印內容的for
-            For k = 0 To Paycoin.Rows.Count - 1
+            For k = PrintRow To Paycoin.Rows.Count - 1
                 ' Each machine takes two 10-unit rows, one for values and one for the rule under
-                ' them, so n machines add 20n units of height. No further page is ever requested,
-                ' so the table has to fit on this page. Cell 0 is printed from its fourth
+                ' them, so n machines add 20n units of height. Cell 0 is printed from its fourth
                 ' character, up to 12 characters.
                 RowList = RowList + 1 '行數加1
                 '文字
@@ -327,6 +329,13 @@ Partial Public Class transfer
                 g.DrawString("┼", PF, Brushes.Black, 655 + ColList, RowSize * RowList)
                 g.DrawString("┤", PF, Brushes.Black, 755 + ColList, RowSize * RowList)
 
+                ' A row that would pass the bottom margin goes on the next page.
+                If k < Paycoin.Rows.Count - 1 And RowSize * (RowList + 2) > e.MarginBounds.Bottom Then
+                    PrintRow = k + 1
+                    e.HasMorePages = True
+                    pFont.Dispose()
+                    Exit Sub
+                End If
             Next
             '內容最末(Next)
 
@@ -371,6 +380,7 @@ Partial Public Class transfer
 
             '頁數足夠可列印(原為1頁)
             e.HasMorePages = False
+            PrintRow = 0
         End If
         pFont.Dispose()
     End Sub

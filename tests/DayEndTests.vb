@@ -126,6 +126,15 @@ Module DayEndTests
         F.Button7.PerformClick()
         Wait()
         Check(Val(F.Tday.Text) = Val(F.bsavetotal.Text) * 1000 + Val(F.csavetotal.Text), "opening stock: " & F.Tday.Text)
+        ' Fifty more hand-overs of the day do not fit on one page: the list goes on to a second.
+        For N = 1 To 50
+            Db("insert into dailytransfer (vdate,overtime,kindcoin,userid) values ('2024-05-09',?,'',?)", "2024-05-09 10:" & Format(N, "00") & ":00", "row" & N)
+        Next
+        F.bdd.Text = "09"
+        F.Button7.PerformClick()
+        Wait()
+        Pdf = PrintFromPreview(F.Button8, F.sPrintPre)
+        Check(Pdf.Contains("row50") AndAlso Pdf.Contains("supervis") AndAlso Pdf.Split(ChrW(12)).Count(Function(P) P.Contains("交班結帳")) = 2, "long day list print: " & Pdf)
     End Sub
 
     Sub CheckbillSnapshotAndLedger()

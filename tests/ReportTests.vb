@@ -87,6 +87,10 @@ Module ReportTests
         Check(IO.File.Exists(Csv) AndAlso IO.File.ReadAllText(Csv).Contains("1,2019-04-02,R01,01,賽車,1300,300" & vbCr & Chr(3) & "2,2019-04-02,R02,01,推幣機,2450,450"), "CSV not written")
         Dim Pdf = PrintSheet(F.Button10)
         Check(Pdf.Contains("R01-01") AndAlso Pdf.Contains("推幣機") AndAlso Pdf.Contains("開箱總枚數:750") AndAlso Not Pdf.Contains("R03"), "print: " & Pdf)
+        ' Printed from the preview window, the rows and the total are those of the preview.
+        Answer(DialogResult.Yes)
+        Pdf = PrintFromPreview(F.Button10, F.sPrintPre)
+        Check(Pdf.Contains("R01-01") AndAlso Pdf.Contains("開箱總枚數:750"), "print from preview: " & Pdf)
     End Sub
 
     Sub ReportCorrectsCount()

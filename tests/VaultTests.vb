@@ -196,5 +196,12 @@ Module VaultTests
         Check(Db("select concat(machno,'/',machine,'/',machser,'/',machfl) from coinout where kindno='3'") = "102/Drummer//", "code not corrected")
         Dim Row = F.Grid1.Rows(0)
         Check("" & Row.Cells(2).Value = "Drummer" AndAlso "" & Row.Cells(3).Value = "" AndAlso "" & Row.Cells(11).Value = "" AndAlso "" & Row.Cells(9).Value = "3", "grid row after correction")
+        ' An unknown code while the gift system is down leaves the next lookup working.
+        F.GetType().GetField("WinGiftStr", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F, "DSN=nowhere")
+        F.machno.Text = "999"
+        Typed(F.machno, vbCr)
+        F.machno.Text = "102"
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.machser, New Object() {EventArgs.Empty})
+        Check(Messages.Any(Function(M) M.StartsWith("無法連線到資料庫")) AndAlso F.machine.Text = "Drummer", "lookup after a gift-system error: " & F.machine.Text)
     End Sub
 End Module

@@ -43,6 +43,26 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        ' The code that the menu asks for before it opens turnover and machmoney (App.config).
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("1127")> _
+        Public ReadOnly Property ScreenPassword() As String
+            Get
+                Return CType(Me("ScreenPassword"), String)
+            End Get
+        End Property
+
+        ' The login code of the supervisor account that building's rebuild of userid writes (App.config).
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("1127")> _
+        Public ReadOnly Property SupervisorCode() As String
+            Get
+                Return CType(Me("SupervisorCode"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
